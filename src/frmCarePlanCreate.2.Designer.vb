@@ -1,0 +1,62 @@
+Partial Class frmCarePlanCreate
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btnExit As System.Windows.Forms.Button
+    Friend WithEvents pnlPlan As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents btnPlan1 As System.Windows.Forms.RadioButton
+    Friend WithEvents btnPlan2 As System.Windows.Forms.RadioButton
+    Friend WithEvents lvSearchItem As System.Windows.Forms.ListView
+    Friend WithEvents grpMasterInfo As System.Windows.Forms.GroupBox
+    Friend WithEvents pnlContinue As System.Windows.Forms.Panel
+    Friend WithEvents rdoContinue As System.Windows.Forms.RadioButton
+    Friend WithEvents rdoRefer As System.Windows.Forms.RadioButton
+    Friend WithEvents rdoFirst As System.Windows.Forms.RadioButton
+    Friend WithEvents txtRiyosyaName1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents pnlApply As System.Windows.Forms.Panel
+    Friend WithEvents rdoDoing As System.Windows.Forms.RadioButton
+    Friend WithEvents rdoAlready As System.Windows.Forms.RadioButton
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents txtAddress As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents txtOfficeName As System.Windows.Forms.TextBox
+    Friend WithEvents txtOfficeAddress As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents txtCareMane As System.Windows.Forms.TextBox
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents dtpFirstDate As System.Windows.Forms.DateTimePicker
+    Friend WithEvents dtpChangeDate As System.Windows.Forms.DateTimePicker
+    Friend WithEvents dtpMakeDate1 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents dtpBirthday As System.Windows.Forms.DateTimePicker
+    Friend WithEvents dtpNinteiDate As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents dtpNinteiE As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents dtpNinteiS As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents cmbCareType As System.Windows.Forms.ComboBox
+    Friend WithEvents txtRiyosyaMemo As System.Windows.Forms.TextBox
+    Friend WithEvents txtOpinion As System.Windows.Forms.TextBox
+    Friend WithEvents txtPolicy As System.Windows.Forms.TextBox
+    Friend WithEvents lblPolicy As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents chkOther As System.Windows.Forms.CheckBox
+    Friend WithEvents chkDisease As System.Windows.Forms.CheckBox
+    Friend WithEvents chkSingle As System.Windows.Forms.CheckBox
+    Friend WithEvents txtOther As System.Windows.Forms.TextBox
+    Friend WithEvents lblOpinion As System.Windows.Forms.Label
+    Friend WithEvents lblIntention As System.Windows.Forms.Label
+    Friend WithEvents pnlPlan1 As System.Windows.Forms.Panel
+    Friend WithEvents pnlButton As System.Windows.Forms.Panel
+    Friend WithEvents btnPdf As System.Windows.Forms.Button
+    Friend WithEvents pnlPlan2 As System.Windows.Forms.Panel
+    Friend WithEvents pnlExec As System.Windows.Forms.Panel
+    Friend WithEvents dtpMakeDate2 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+
+End Class
