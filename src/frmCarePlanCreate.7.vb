@@ -200,6 +200,121 @@ Partial Public Class frmCarePlanCreate
     End Function
 
     ''' <summary>
+    ''' Fills the CarePlan template from the table 1 screen, writes it to PDF in the PDF folder, then
+    ''' opens the file. It follows the same job order and return rules as printPlan2.
+    ''' </summary>
+    Private Function printPlan1() As Boolean
+        Try
+            Dim strPrtPath As String
+            Dim strPrnName As String
+            Dim strFileName As String
+            Dim cndrw As CnDraw
+            Dim cnfrm As CnForm
+            Dim bolJobStarted As Boolean
+            Dim cnJob As CnFileOutJob
+            Dim lst_emergency As CnListField
+
+            strPrtPath = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location)
+            strFileName = String.Empty
+            cndrw = New Hos.CnDraw.CnDraw
+            cnfrm = Nothing
+            bolJobStarted = False
+            strPrnName = strPrtPath & strPdfCurFolder
+
+            If (System.IO.Directory.Exists(strPrnName) = False) Then
+                System.IO.Directory.CreateDirectory(strPrnName)
+            End If
+
+            Try
+                ' 帳票の印刷
+                cndrw.Initialize()
+                cndrw.FormPath = strPrtPath + "\Coreports\"
+                cndrw.DocumentPath = strPrnName
+                cnfrm = cndrw.OpenForm("CarePlan.rse")
+
+                ' PDFの出力
+                strFileName = CStr("Plan1_" + strSelectedKey + dtpMakeDate1.Value.ToString("_yyyyMMdd") + ".pdf")
+                cnJob = New CnFileOutJob(ConFileType.TYPE_PDFDOCUMENT, strFileName)
+                cnJob.Document.Compress = True
+
+                Try
+                    ' 印刷のJobを開始
+                    cndrw.StartJob(cnJob)
+
+                    '用紙サイズ設定
+                    cndrw.ActiveJobs(0).CnPrinter.SetFormSize(cnfrm)
+
+                    If (setPlan1LayersClear(cnfrm) = False) Then
+                        Return False
+                    End If
+
+                    ' 項目を印字（日付は画面の表示のまま、未入力の認定日は空欄）
+                    With cnfrm.CnObjects
+                        CType(.Items("datMakeDate"), CnText).Text = dtpMakeDate1.Text
+                        CType(.Items("datRiyosyaName"), CnText).Text = txtRiyosyaName1.Text
+                        CType(.Items("datBirthday"), CnText).Text = dtpBirthday.Text
+                        CType(.Items("datAddress"), CnText).Text = txtAddress.Text
+                        CType(.Items("datCareType"), CnText).Text = cmbCareType.Text
+                        CType(.Items("datNinteiDate"), CnText).Text = If(dtpNinteiDate.Checked, dtpNinteiDate.Text, String.Empty)
+                        CType(.Items("datNinteiPeriod"), CnText).Text = dtpNinteiS.Text & " ～ " & dtpNinteiE.Text
+                        CType(.Items("datCareMane"), CnText).Text = txtCareMane.Text
+                        CType(.Items("datOffice"), CnText).Text = txtOfficeName.Text & "　" & txtOfficeAddress.Text
+                        CType(.Items("datContinue"), CnText).Text = If(rdoFirst.Checked, rdoFirst.Text, If(rdoRefer.Checked, rdoRefer.Text, rdoContinue.Text))
+                        CType(.Items("datApply"), CnText).Text = If(rdoAlready.Checked, rdoAlready.Text, rdoDoing.Text)
+                        CType(.Items("datChangeDate"), CnText).Text = dtpChangeDate.Text
+                        CType(.Items("datFirstDate"), CnText).Text = dtpFirstDate.Text
+                        CType(.Items("datRiyosyaMemo"), CnText).Text = txtRiyosyaMemo.Text
+                        CType(.Items("datFamilyMemo"), CnText).Text = txtFamilyMemo.Text
+                        CType(.Items("datOpinion"), CnText).Text = txtOpinion.Text
+                        CType(.Items("datPolicy"), CnText).Text = txtPolicy.Text
+                        CType(.Items("datReason"), CnText).Text = _
+                            If(chkSingle.Checked, "■", "□") & chkSingle.Text & "　" & _
+                            If(chkDisease.Checked, "■", "□") & chkDisease.Text & "　" & _
+                            If(chkOther.Checked, "■", "□") & chkOther.Text & "（" & txtOther.Text & "）"
+                        lst_emergency = CType(.Items("listEmergency"), CnListField)
+                    End With
+
+                    ' 緊急連絡先（２名：氏名、続柄、住所、連絡先）
+                    For row As Integer = 0 To 1
+                        For col As Integer = 0 To SPRED_EMERGENCY_MAX_COL - 1
+                            lst_emergency.ListText(col, row, spdEmergency_Sheet1.Cells(row, col).Text)
+                        Next
+                    Next
+
+                    ' 帳票の印刷
+                    cnfrm.PrintOut()
+                    bolJobStarted = True
+
+                Catch ex As Exception
+                    Return False
+                Finally
+                    ' 印刷Jobを終了
+                    cndrw.EndJob()
+
+                    ' 画面を閉じる
+                    cnfrm.Close()
+
+                End Try
+
+            Catch ex As Exception
+
+                Return False
+            Finally
+                cndrw.Dispose()
+
+            End Try
+
+            If (bolJobStarted) Then
+                Call Disp_ExecPdf(strPrnName + strFileName)
+            End If
+
+            Return bolJobStarted
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
     ''' Fills the CarePlanDetail template from spdPlan2_Sheet1, writes it to PDF in the PDF folder,
     ''' then opens the file. Returns True only when the PDF was printed. Every failure returns False
     ''' and is not raised.
