@@ -696,9 +696,15 @@ Partial Public Class frmCarePlanCreate
         Dim NewProc As New Process
         Try
             With ProcInfo
-                .FileName = strToFile               ' PDF のフルパス
+                .FileName = strToFile.Replace("\"c, IO.Path.DirectorySeparatorChar)   ' PDF のフルパス（区切り文字はOSに合わせる）
                 .CreateNoWindow = False             ' ウィンドウは明示的に作成
                 .WindowStyle = ProcessWindowStyle.Maximized    ' 最大化で起動
+                ' Mono（Linux）の関連付け起動は失敗するため、xdg-open で既定のビューアを起動する
+                If Environment.OSVersion.Platform = PlatformID.Unix Then
+                    .Arguments = """" & .FileName & """"
+                    .FileName = "xdg-open"
+                    .UseShellExecute = False
+                End If
             End With
             With NewProc
                 .StartInfo = ProcInfo

@@ -30,7 +30,7 @@ Public Class frmLogin
         'ケアマネ情報（ID,PASS,RECNO,NAME,OFFICE）から、IDとパスワードの組を探す
         For Each strData As String() In CommonUtil.ReadCsvData("CareManager.csv")
             If strData(0) = txtUserID.Text AndAlso strData(1) = txtPassword.Text Then
-                Dim loginInfo As SYSTEM_INFO.CareManeMaster
+                Dim loginInfo As New SYSTEM_INFO.CareManeMaster
                 loginInfo.setCareManeMaster(strData(0), strData(1), strData(2), strData(3), strData(4))
                 txtPassword.Clear()
                 Dim frm As New frmMain(loginInfo)

@@ -3,6 +3,7 @@
 ' straight to the sheet model, and saves and reopens sheets as XML.
 Imports System.ComponentModel
 Imports System.Globalization
+Imports System.Linq
 Imports System.Xml
 Imports System.Xml.Linq
 Imports FarPoint.Win.Spread.CellType
@@ -316,7 +317,7 @@ Namespace FarPoint.Win.Spread
         Friend Function Selection() As Model.CellRange
             Dim cells As DataGridViewSelectedCellCollection = grid.SelectedCells
             If cells.Count <= 1 Then Return Nothing
-            If cells.Count >= grid.RowCount * grid.Columns.GetColumnCount(DataGridViewElementStates.Visible) Then
+            If cells.Count >= grid.RowCount * grid.Columns.Cast(Of DataGridViewColumn).Count(Function(c) c.Visible) Then
                 Return New Model.CellRange(-1, -1, -1, -1)
             End If
             Dim r0 As Integer = Integer.MaxValue, r1 As Integer = -1, c0 As Integer = Integer.MaxValue, c1 As Integer = -1
