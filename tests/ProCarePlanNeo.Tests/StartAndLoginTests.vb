@@ -36,4 +36,54 @@ Public Class StartAndLoginTests
             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub Start_OpensTheLicenceScreenWhenNoLicenceIsRegistered()
+        Dim licence As frmLicense = Nothing
+        Run(Sub()
+                Using timer As New System.Windows.Forms.Timer With {.Interval = 100}
+                    AddHandler timer.Tick, Sub()
+                                               licence = Application.OpenForms.OfType(Of frmLicense).FirstOrDefault()
+                                               If licence Is Nothing OrElse Not licence.Visible Then Return
+                                               timer.Stop()
+                                               Assert.NotNull(licence.Icon)
+                                               Assert.NotNull(licence.btnExecute.Image)
+                                               Assert.Empty(Application.OpenForms.OfType(Of frmSplash))
+                                               licence.Close()
+                                           End Sub
+                    timer.Start()
+                    clsMain.Main()
+                End Using
+            End Sub)
+        Assert.NotNull(licence)
+    End Sub
+
+    <Fact>
+    Public Sub Licence_RefusesAnEmptyKey()
+        Run(Sub()
+                Dim licence As New frmLicense
+                licence.Show()
+                Assert.Equal({"ライセンス番号を入力してください。"}, Messages(Sub() licence.btnExecute.PerformClick()))
+                Assert.Empty(Application.OpenForms.OfType(Of frmLogin))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Menu_OpensEachFormAndShowsAgainWhenItCloses()
+        Run(Sub()
+                Dim menu As frmMain = ShowOwned(New frmMain(LoginInfo()))
+                For Each button As Button In {menu.btnCareManager, menu.btnCarePlan, menu.btnImport, menu.btnExport}
+                    button.PerformClick()
+                    Dim child As Form = Application.OpenForms.Cast(Of Form).Single(Function(f) f.Owner Is menu)
+                    Assert.True(child.Visible)
+                    Assert.False(menu.Visible)
+                    child.Close()
+                    Assert.True(menu.Visible)
+                Next
+                Dim login As Form = menu.Owner
+                login.Hide()
+                menu.btnExit.PerformClick()
+                Assert.True(login.Visible)
+            End Sub)
+    End Sub
+
 End Class
