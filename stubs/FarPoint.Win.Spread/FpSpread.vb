@@ -417,12 +417,31 @@ Namespace FarPoint.Win.Spread
             End If
         End Sub
 
-        ''' <summary>Headers are drawn by the sheet's header renderers.</summary>
+        ''' <summary>Headers are drawn by the sheet's header renderers; text cells draw as much of
+        ''' their text as the cell holds.</summary>
         Private Sub grid_CellPainting(ByVal sender As Object, ByVal e As DataGridViewCellPaintingEventArgs) Handles grid.CellPainting
             Dim sheet As SheetView = ActiveSheet
             Dim renderer As IRenderer = Nothing
             Dim selected As Boolean = False
-            If e.RowIndex = -1 AndAlso e.ColumnIndex >= 0 Then
+            If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
+                If Not TypeOf grid(e.ColumnIndex, e.RowIndex) Is DataGridViewTextBoxCell OrElse grid(e.ColumnIndex, e.RowIndex).IsInEditMode Then Return
+                Dim isSelected As Boolean = (e.State And DataGridViewElementStates.Selected) <> 0
+                Using back As New SolidBrush(If(isSelected, e.CellStyle.SelectionBackColor, e.CellStyle.BackColor))
+                    e.Graphics.FillRectangle(back, e.CellBounds)
+                End Using
+                e.Paint(e.ClipBounds, DataGridViewPaintParts.Border)
+                Dim align As Integer = CInt(e.CellStyle.Alignment)
+                Dim v As Integer = If(align >= 256, 2, If(align >= 16, 1, 0))
+                Using format As New StringFormat With {.Alignment = CType(CInt(Math.Log(align >> (4 * v), 2)), StringAlignment), _
+                                                       .LineAlignment = CType(v, StringAlignment)}, _
+                      brush As New SolidBrush(If(isSelected, e.CellStyle.SelectionForeColor, e.CellStyle.ForeColor))
+                    If e.CellStyle.WrapMode <> DataGridViewTriState.True Then format.FormatFlags = StringFormatFlags.NoWrap
+                    e.Graphics.DrawString(Convert.ToString(e.FormattedValue), e.CellStyle.Font, brush, _
+                                          New RectangleF(e.CellBounds.X + 2, e.CellBounds.Y, e.CellBounds.Width - 4, e.CellBounds.Height), format)
+                End Using
+                e.Handled = True
+                Return
+            ElseIf e.RowIndex = -1 AndAlso e.ColumnIndex >= 0 Then
                 renderer = sheet.ColumnHeader.DefaultStyle.Renderer
                 For Each cell As DataGridViewCell In grid.SelectedCells
                     selected = selected OrElse cell.ColumnIndex = e.ColumnIndex
@@ -487,11 +506,17 @@ Namespace FarPoint.Win.Spread
 
 #Region "files"
 
-        ''' <summary>Writes the active sheet's sizes and each cell's value and back colour.</summary>
+        ''' <summary>Writes the active sheet's headers, sizes, and each cell's value and back colour.</summary>
         Public Sub Save(ByVal fileName As String, ByVal dataOnly As Boolean)
             Dim sheet As SheetView = ActiveSheet
             Dim root As New XElement("Sheet", New XAttribute("Name", If(sheet.SheetName, String.Empty)), _
-                                     New XAttribute("RowCount", sheet.RowCount), New XAttribute("ColumnCount", sheet.ColumnCount))
+                                     New XAttribute("RowCount", sheet.RowCount), New XAttribute("ColumnCount", sheet.ColumnCount), _
+                                     New XAttribute("RowHeaderVisible", sheet.RowHeader.Visible), _
+                                     New XAttribute("RowHeaderWidth", sheet.RowHeader.Columns(0).Width), _
+                                     New XAttribute("ColumnHeaderRowCount", sheet.ColumnHeader.RowCount))
+            For r As Integer = 0 To sheet.ColumnHeader.RowCount - 1
+                root.Add(New XElement("HeaderRow", New XAttribute("Index", r), New XAttribute("Height", sheet.ColumnHeader.Rows(r).Height)))
+            Next
             For c As Integer = 0 To sheet.ColumnCount - 1
                 root.Add(New XElement("Column", New XAttribute("Index", c), New XAttribute("Width", sheet.Columns(c).Width)))
             Next
@@ -524,6 +549,12 @@ Namespace FarPoint.Win.Spread
             End Using
             Dim sheet As New SheetView With {.SheetName = root.@Name, _
                                              .RowCount = CInt(root.@RowCount), .ColumnCount = CInt(root.@ColumnCount)}
+            sheet.RowHeader.Visible = XmlConvert.ToBoolean(root.@RowHeaderVisible)
+            sheet.RowHeader.Columns(0).Width = XmlConvert.ToSingle(root.@RowHeaderWidth)
+            sheet.ColumnHeader.RowCount = CInt(root.@ColumnHeaderRowCount)
+            For Each element As XElement In root.<HeaderRow>
+                sheet.ColumnHeader.Rows(CInt(element.@Index)).Height = XmlConvert.ToSingle(element.@Height)
+            Next
             For Each element As XElement In root.<Column>
                 sheet.Columns(CInt(element.@Index)).Width = XmlConvert.ToSingle(element.@Width)
             Next

@@ -10,11 +10,10 @@ Friend Module Ui
     Public ReadOnly ReportsFolder As String = Path.Combine(ExeFolder, "Reports")
     Private ReadOnly OriginalData As String = Path.Combine(ExeFolder, "DataBase.orig")
 
-    ''' <summary>Puts back the shipped DataBase files and removes the PDFs.</summary>
+    ''' <summary>Puts back the shipped DataBase files (copied beside the tests as DataBase.orig) and removes the PDFs.</summary>
     Public Sub ResetData()
         ' xdg-open hands each printed PDF to $BROWSER, here a viewer that shows nothing: the tests read the PDFs.
         Environment.SetEnvironmentVariable("BROWSER", "true")
-        If Not Directory.Exists(OriginalData) Then CommonUtil.CopyDirectory(DataFolder, OriginalData)
         Directory.Delete(DataFolder, True)
         CommonUtil.CopyDirectory(OriginalData, DataFolder)
         If Directory.Exists(ReportsFolder) Then Directory.Delete(ReportsFolder, True)
