@@ -91,7 +91,7 @@ Public Class CarePlanTable2Tests
 
                 frm.btnPdf.PerformClick()
                 Dim text As String = PdfText(TodaysPdf(2, "00001"))
-                For Each expected As String In {"居宅サービス計画書（２）", "山田太郎", "歩行が不安定", "入浴の介助", "○", "訪問介護", "ひまわり訪問介護センター"}
+                For Each expected As String In {"居宅サービス計画書（２）", "山田太郎", "歩行が不安定", "入浴の介助", "○訪問介護", "ひまわり訪問介護センター"}
                     Assert.Contains(expected, text)
                 Next
             End Sub)
