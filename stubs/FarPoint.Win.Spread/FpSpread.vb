@@ -237,6 +237,7 @@ Namespace FarPoint.Win.Spread
                 ElseIf TypeOf kv.Value.CellType Is ComboBoxCellType Then
                     Dim combo As New DataGridViewComboBoxCell With {.MaxDropDownItems = Math.Max(1, CType(kv.Value.CellType, ComboBoxCellType).MaxDrop)}
                     combo.Items.AddRange(CType(kv.Value.CellType, ComboBoxCellType).Items)
+                    If kv.Value.Text <> String.Empty AndAlso Not combo.Items.Contains(kv.Value.Text) Then combo.Items.Add(kv.Value.Text)
                     grid.Rows(kv.Key.Y).Cells(kv.Key.X) = combo
                 End If
             Next
@@ -307,11 +308,32 @@ Namespace FarPoint.Win.Spread
         Private Function CanEdit(ByVal row As Integer, ByVal column As Integer) As Boolean
             Dim sheet As SheetView = ActiveSheet
             If sheet.OperationMode = OperationMode.ReadOnly Then Return False
-            Dim anchor As Point? = sheet.Cells.Anchor(row, column)
-            If anchor.HasValue AndAlso anchor.Value <> New Point(column, row) Then Return False
+            If AnchorOf(row, column) <> New Point(column, row) Then Return False
             Dim cell As Cell = sheet.Cells.Find(row, column)
             If cell Is Nothing Then Return True
             Return Not cell.Locked AndAlso Not (TypeOf cell.CellType Is TextCellType AndAlso CType(cell.CellType, TextCellType).ReadOnly)
+        End Function
+
+        ''' <summary>The cell whose span covers (row, column): itself where no span does.</summary>
+        Private Function AnchorOf(ByVal row As Integer, ByVal column As Integer) As Point
+            Return If(ActiveSheet.Cells.Anchor(row, column), New Point(column, row))
+        End Function
+
+        ''' <summary>The screen block of the span that covers a cell with the given bounds.</summary>
+        Private Function SpanBounds(ByVal row As Integer, ByVal column As Integer, ByVal bounds As Rectangle) As Rectangle
+            Dim anchor As Point = AnchorOf(row, column)
+            Dim cell As Cell = ActiveSheet.Cells(anchor.Y, anchor.X)
+            Dim top As Integer = bounds.Y, left As Integer = bounds.X, height As Integer = 0, width As Integer = 0
+            For r As Integer = anchor.Y To Math.Min(anchor.Y + cell.RowSpan, grid.RowCount) - 1
+                If r < row Then top -= grid.Rows(r).Height
+                height += grid.Rows(r).Height
+            Next
+            For c As Integer = anchor.X To Math.Min(anchor.X + cell.ColumnSpan, grid.ColumnCount) - 1
+                If Not grid.Columns(c).Visible Then Continue For
+                If c < column Then left -= grid.Columns(c).Width
+                width += grid.Columns(c).Width
+            Next
+            Return New Rectangle(left, top, width, height)
         End Function
 
         Friend Function Selection() As Model.CellRange
@@ -363,6 +385,13 @@ Namespace FarPoint.Win.Spread
             End If
         End Sub
 
+        ''' <summary>Text typed into an editable combo becomes one of its entries.</summary>
+        Private Sub grid_CellValidating(ByVal sender As Object, ByVal e As DataGridViewCellValidatingEventArgs) Handles grid.CellValidating
+            Dim combo As DataGridViewComboBoxCell = TryCast(grid(e.ColumnIndex, e.RowIndex), DataGridViewComboBoxCell)
+            Dim text As String = Convert.ToString(e.FormattedValue)
+            If combo IsNot Nothing AndAlso text <> String.Empty AndAlso Not combo.Items.Contains(text) Then combo.Items.Add(text)
+        End Sub
+
         Private Sub grid_CellBeginEdit(ByVal sender As Object, ByVal e As DataGridViewCellCancelEventArgs) Handles grid.CellBeginEdit
             e.Cancel = Not CanEdit(e.RowIndex, e.ColumnIndex)
         End Sub
@@ -373,6 +402,8 @@ Namespace FarPoint.Win.Spread
             editor.ImeMode = cell.ImeMode
             If TypeOf editor Is TextBox AndAlso TypeOf cell.CellType Is TextCellType Then
                 CType(editor, TextBox).MaxLength = CType(cell.CellType, TextCellType).MaxLength
+            ElseIf TypeOf editor Is ComboBox AndAlso TypeOf cell.CellType Is ComboBoxCellType Then
+                CType(editor, ComboBox).DropDownStyle = If(CType(cell.CellType, ComboBoxCellType).Editable, ComboBoxStyle.DropDown, ComboBoxStyle.DropDownList)
             End If
             RaiseEvent EditModeOn(Me, EventArgs.Empty)
         End Sub
@@ -385,13 +416,15 @@ Namespace FarPoint.Win.Spread
 
         Private Sub grid_CurrentCellChanged(ByVal sender As Object, ByVal e As EventArgs) Handles grid.CurrentCellChanged
             If grid.CurrentCell IsNot Nothing AndAlso ActiveSheet IsNot Nothing Then
-                ActiveSheet.SetActive(grid.CurrentCell.RowIndex, grid.CurrentCell.ColumnIndex)
+                Dim anchor As Point = AnchorOf(grid.CurrentCell.RowIndex, grid.CurrentCell.ColumnIndex)
+                ActiveSheet.SetActive(anchor.Y, anchor.X)
             End If
         End Sub
 
         Private Sub grid_CellDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles grid.CellDoubleClick
             If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
-                RaiseEvent CellDoubleClick(Me, New CellClickEventArgs(e.RowIndex, e.ColumnIndex))
+                Dim anchor As Point = AnchorOf(e.RowIndex, e.ColumnIndex)
+                RaiseEvent CellDoubleClick(Me, New CellClickEventArgs(anchor.Y, anchor.X))
             End If
         End Sub
 
@@ -401,7 +434,12 @@ Namespace FarPoint.Win.Spread
 
         Private Sub grid_CellFormatting(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs) Handles grid.CellFormatting
             Dim sheet As SheetView = ActiveSheet
-            Dim cell As Cell = sheet.Cells.Find(e.RowIndex, e.ColumnIndex)
+            Dim anchor As Point = AnchorOf(e.RowIndex, e.ColumnIndex)
+            Dim cell As Cell = sheet.Cells.Find(anchor.Y, anchor.X)
+            If anchor <> New Point(e.ColumnIndex, e.RowIndex) AndAlso TypeOf grid(e.ColumnIndex, e.RowIndex) Is DataGridViewTextBoxCell Then
+                e.Value = cell.Text
+                e.FormattingApplied = True
+            End If
             If Not sheet.SelectionBackColor.IsEmpty Then
                 e.CellStyle.SelectionBackColor = sheet.SelectionBackColor
                 e.CellStyle.SelectionForeColor = Color.Black
@@ -418,7 +456,7 @@ Namespace FarPoint.Win.Spread
         End Sub
 
         ''' <summary>Headers are drawn by the sheet's header renderers; text cells draw as much of
-        ''' their text as the cell holds.</summary>
+        ''' their text as the cell holds, a span's cells each their part of one block.</summary>
         Private Sub grid_CellPainting(ByVal sender As Object, ByVal e As DataGridViewCellPaintingEventArgs) Handles grid.CellPainting
             Dim sheet As SheetView = ActiveSheet
             Dim renderer As IRenderer = Nothing
@@ -429,7 +467,13 @@ Namespace FarPoint.Win.Spread
                 Using back As New SolidBrush(If(isSelected, e.CellStyle.SelectionBackColor, e.CellStyle.BackColor))
                     e.Graphics.FillRectangle(back, e.CellBounds)
                 End Using
-                e.Paint(e.ClipBounds, DataGridViewPaintParts.Border)
+                Dim block As Rectangle = SpanBounds(e.RowIndex, e.ColumnIndex, e.CellBounds)
+                Using pen As New Pen(grid.GridColor)
+                    If e.CellBounds.Bottom = block.Bottom Then e.Graphics.DrawLine(pen, e.CellBounds.Left, e.CellBounds.Bottom - 1, e.CellBounds.Right - 1, e.CellBounds.Bottom - 1)
+                    If e.CellBounds.Right = block.Right Then e.Graphics.DrawLine(pen, e.CellBounds.Right - 1, e.CellBounds.Top, e.CellBounds.Right - 1, e.CellBounds.Bottom - 1)
+                End Using
+                Dim state As Drawing2D.GraphicsState = e.Graphics.Save()
+                e.Graphics.SetClip(e.CellBounds, Drawing2D.CombineMode.Intersect)
                 Dim align As Integer = CInt(e.CellStyle.Alignment)
                 Dim v As Integer = If(align >= 256, 2, If(align >= 16, 1, 0))
                 Using format As New StringFormat With {.Alignment = CType(CInt(Math.Log(align >> (4 * v), 2)), StringAlignment), _
@@ -437,8 +481,9 @@ Namespace FarPoint.Win.Spread
                       brush As New SolidBrush(If(isSelected, e.CellStyle.SelectionForeColor, e.CellStyle.ForeColor))
                     If e.CellStyle.WrapMode <> DataGridViewTriState.True Then format.FormatFlags = StringFormatFlags.NoWrap
                     e.Graphics.DrawString(Convert.ToString(e.FormattedValue), e.CellStyle.Font, brush, _
-                                          New RectangleF(e.CellBounds.X + 2, e.CellBounds.Y, e.CellBounds.Width - 4, e.CellBounds.Height), format)
+                                          New RectangleF(block.X + 2, block.Y, block.Width - 4, block.Height), format)
                 End Using
+                e.Graphics.Restore(state)
                 e.Handled = True
                 Return
             ElseIf e.RowIndex = -1 AndAlso e.ColumnIndex >= 0 Then
