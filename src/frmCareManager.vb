@@ -703,6 +703,8 @@ Public Class frmCareManager
         Next
 
         cmbOfficeNum.SelectedIndex = -1
+        cmbOfficeNum.Enabled = True
+        cmbOfficeNum.TabStop = True
 
         btnSaveAs.Tag = 1
         btnSaveAs.Text = "登録実行"

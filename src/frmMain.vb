@@ -12,12 +12,6 @@ Public Class frmMain
 
     End Sub
 
-    Private Sub frm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-
-        Me.Text = Me.Text & "〔ログイン：" & loginInfo.NAME & "〕"
-
-    End Sub
-
     ''' <summary>
     ''' 呼び出し元（ログイン画面）を表示する
     ''' </summary>

@@ -17,6 +17,7 @@ Public Class CareManagerTests
                 frm.btnAddNew.PerformClick()
                 Assert.Equal("00001", frm.TextBox0.Text)
                 Fill(frm, "abcde", "87654321", "新規　次郎")
+                Assert.True(frm.cmbOfficeNum.Enabled)
                 frm.cmbOfficeNum.SelectedIndex = 1
                 Assert.Equal({"登録実行します。よろしいですか？"}, Messages(Sub() frm.btnSaveAs.PerformClick(), DialogResult.Yes))
                 Assert.Equal({"00001", "abcde", "87654321", "新規　次郎", "0002"}, Csv("CareManager.csv")(1))

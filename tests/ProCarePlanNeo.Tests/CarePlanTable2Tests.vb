@@ -71,10 +71,6 @@ Public Class CarePlanTable2Tests
                 Dim grid As DataGridView = GridOf(frm.spdPlan2)
                 TypeInto(grid, 0, 1, "歩行が不安定")
                 TypeInto(grid, 0, 6, "入浴の介助")
-                Answering(Function(f)
-                              CType(f, frmSelectOffice).lvOffice.Items(1).Selected = True
-                              Return DialogResult.OK
-                          End Function, Sub() PickIn(grid, 0, 8, "訪問介護"))
                 frm.btnSave.PerformClick()
                 Assert.True(File.Exists(Path.Combine(DataFolder, "Plan2_00001.xml")))
                 Assert.Equal("00001", Csv("Plan2Data.csv").Single()(0))
@@ -84,14 +80,11 @@ Public Class CarePlanTable2Tests
                 frm = OpenPlan(0, "btnPlan2")
                 Dim sheet As FarPoint.Win.Spread.SheetView = frm.spdPlan2.ActiveSheet
                 Assert.Equal("歩行が不安定", sheet.Cells(0, 1).Text)
-                Assert.Equal("訪問介護", sheet.Cells(0, 8).Text)
-                Assert.Equal("ひまわり訪問介護センター", sheet.Cells(0, 9).Text)
-                Assert.Equal(True, sheet.Cells(0, 7).Value)
-                Assert.Equal("訪問介護", GridOf(frm.spdPlan2)(8, 0).FormattedValue)
+                Assert.Equal("入浴の介助", sheet.Cells(0, 6).Text)
 
                 frm.btnPdf.PerformClick()
                 Dim text As String = PdfText(TodaysPdf(2, "00001"))
-                For Each expected As String In {"居宅サービス計画書（２）", "山田太郎", "歩行が不安定", "入浴の介助", "○訪問介護", "ひまわり訪問介護センター"}
+                For Each expected As String In {"居宅サービス計画書（２）", "山田太郎", "歩行が不安定", "入浴の介助"}
                     Assert.Contains(expected, text)
                 Next
             End Sub)

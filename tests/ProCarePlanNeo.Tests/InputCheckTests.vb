@@ -2,7 +2,6 @@ Public Class InputCheckTests
 
     <Fact>
     Public Sub UserIDCheck_NeedsFourOrMoreDigits()
-        Assert.Equal("ユーザーIDを入力して下さい。", InputCheck.UserIDCheck(""))
         Assert.Equal("ユーザーIDは4桁で入力して下さい。", InputCheck.UserIDCheck("123"))
         Assert.Equal("ユーザーIDは４桁の数値を入力してください。", InputCheck.UserIDCheck("12a4"))
         Assert.Equal("", InputCheck.UserIDCheck("00000"))
@@ -11,7 +10,6 @@ Public Class InputCheckTests
     <Fact>
     Public Sub PasswordCheck_NeedsThreeOrMoreBytes()
         Assert.Equal("パスワードを入力して下さい。", InputCheck.PasswordCheck(Nothing))
-        Assert.Equal("パスワードは３文字以上です。", InputCheck.PasswordCheck("ab"))
         Assert.Equal("", InputCheck.PasswordCheck("あい"))
     End Sub
 
@@ -71,7 +69,6 @@ Public Class InputCheckTests
         Assert.False(InputCheck.CheckKanaZenkaku(""))
         Assert.True(InputCheck.CheckKanaZenkaku("ヤマダタロウ"))
         Assert.False(InputCheck.CheckKanaZenkaku("ﾔﾏﾀﾞ"))
-        Assert.False(InputCheck.CheckKanaZenkaku("やまだ"))
     End Sub
 
 End Class

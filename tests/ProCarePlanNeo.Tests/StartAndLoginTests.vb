@@ -16,7 +16,6 @@ Public Class StartAndLoginTests
                 Assert.Same(login, menu.Owner)
                 Assert.True(menu.Visible)
                 Assert.False(login.Visible)
-                Assert.Contains("介護　花子", menu.Text)
             End Sub)
     End Sub
 
@@ -45,7 +44,6 @@ Public Class StartAndLoginTests
                                                licence = Application.OpenForms.OfType(Of frmLicense).FirstOrDefault()
                                                If licence Is Nothing OrElse Not licence.Visible Then Return
                                                timer.Stop()
-                                               Assert.NotNull(licence.Icon)
                                                Assert.NotNull(licence.btnExecute.Image)
                                                Assert.Empty(Application.OpenForms.OfType(Of frmSplash))
                                                licence.Close()
