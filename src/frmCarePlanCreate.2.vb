@@ -78,6 +78,14 @@ Partial Public Class frmCarePlanCreate
         End If
     End Sub
 
+    ''' <summary>
+    ''' 初回表示時は[第1表]を選択し、先頭の利用者を表示します。
+    ''' </summary>
+    Private Sub frmCarePlanCreate_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+        btnPlan1.Checked = True
+        btnPlan1_Click(btnPlan1, New System.EventArgs())
+    End Sub
+
     Private Sub frmCarePlanCreate_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) _
           Handles MyBase.Load
         Dim i, j, k, l As Integer

@@ -87,6 +87,7 @@ Partial Public Class frmCarePlanCreate
 
             If IsDate(userInfo.NDATE) Then 'ndate
                 dtpNinteiDate.Value = userInfo.NDATE
+                dtpNinteiDate.Checked = True
             Else
                 dtpNinteiDate.Checked = False
             End If
@@ -134,6 +135,8 @@ Partial Public Class frmCarePlanCreate
                     Else
                         rdoDoing.Checked = True
                     End If
+                    pnlContinue.Tag = listHidden.Items.Item(i).SubItems(10).Text
+                    pnlApply.Tag = listHidden.Items.Item(i).SubItems(11).Text
 
                     dtpChangeDate.Value = listHidden.Items.Item(i).SubItems(SPRED3_DEF_ROW_HEIGHT).Text
                     dtpFirstDate.Value = listHidden.Items.Item(i).SubItems(13).Text

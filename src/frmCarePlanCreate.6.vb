@@ -247,8 +247,8 @@ Partial Public Class frmCarePlanCreate
             For rowIndex = 0 To listHidden.Items.Count - 1
                 strLine = String.Empty
                 For colIndex = 0 To listHidden.Columns.Count - 1
-                    ' Line breaks become "|" so that each record stays on one line of the file.
-                    strLine = strLine & listHidden.Items.Item(rowIndex).SubItems(colIndex).Text.Replace(vbCrLf, "|") & ","
+                    ' Line breaks (CR LF, or LF alone) become "|" so that each record stays on one line of the file.
+                    strLine = strLine & listHidden.Items.Item(rowIndex).SubItems(colIndex).Text.Replace(vbCrLf, "|").Replace(vbLf, "|") & ","
                 Next
                 ' This drops the trailing comma. It requires at least one column: with none,
                 ' Remove(-1, 1) throws, and the function returns False.

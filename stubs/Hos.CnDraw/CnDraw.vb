@@ -2,6 +2,7 @@
 ' (an XML file of layers and positioned objects, see src/Coreports), lets the program fill the
 ' objects, and PrintOut writes the form as a PDF through PDFsharp with the IPA Gothic font.
 Imports System.IO
+Imports System.Linq
 Imports System.Xml
 Imports System.Xml.Linq
 Imports Hos.CnDraw.Constants
@@ -40,24 +41,28 @@ Namespace Hos.CnDraw.Object
             If Border Then gfx.DrawRectangle(XPens.Black, Bounds)
         End Sub
 
-        ''' <summary>Writes text into a box, breaking lines at line feeds and where the box ends.</summary>
+        ''' <summary>Writes text into a box, breaking lines at line feeds and where the box ends;
+        ''' what passes the box's lower edge is cut off.</summary>
         Friend Sub DrawText(ByVal gfx As XGraphics, ByVal text As String, ByVal box As XRect)
             If String.IsNullOrEmpty(text) Then Return
             Dim font As New XFont(CnDraw.FontName, FontSize)
             Dim y As Double = box.Y + 1
+            Dim state As XGraphicsState = gfx.Save()
+            gfx.IntersectClip(box)
             For Each paragraph As String In text.Replace(vbCrLf, vbLf).Split(ControlChars.Lf)
                 Dim line As String = String.Empty
                 For Each ch As Char In paragraph
                     If line <> String.Empty AndAlso gfx.MeasureString(line & ch, font).Width > box.Width - 2 Then
-                        gfx.DrawString(line, font, XBrushes.Black, box.X + 1, y, XStringFormats.TopLeft)
+                        If y < box.Bottom Then gfx.DrawString(line, font, XBrushes.Black, box.X + 1, y, XStringFormats.TopLeft)
                         y += font.Height
                         line = String.Empty
                     End If
                     line &= ch
                 Next
-                gfx.DrawString(line, font, XBrushes.Black, box.X + 1, y, XStringFormats.TopLeft)
+                If y < box.Bottom Then gfx.DrawString(line, font, XBrushes.Black, box.X + 1, y, XStringFormats.TopLeft)
                 y += font.Height
             Next
+            gfx.Restore(state)
         End Sub
     End Class
 
@@ -76,11 +81,13 @@ Namespace Hos.CnDraw.Object
         End Sub
     End Class
 
-    ''' <summary>A table of Rows by Columns cells over the object's box.</summary>
+    ''' <summary>A table of Rows by Columns cells over the object's box, the columns equal or as
+    ''' wide as the template's ColumnWidths give.</summary>
     Public Class CnListField
         Inherits CnObject
         Friend Rows As Integer = 1
         Friend Columns As Integer = 1
+        Friend ColumnWidths As Double()
         Private ReadOnly texts As New Dictionary(Of Point, String)
 
         Public Sub ListText(ByVal col As Integer, ByVal row As Integer, ByVal text As String)
@@ -95,10 +102,13 @@ Namespace Hos.CnDraw.Object
 
         Friend Overrides Sub Draw(ByVal gfx As XGraphics)
             MyBase.Draw(gfx)
-            Dim w As Double = Bounds.Width / Columns, h As Double = Bounds.Height / Rows
+            Dim h As Double = Bounds.Height / Rows
             For r As Integer = 0 To Rows - 1
+                Dim x As Double = Bounds.X
                 For c As Integer = 0 To Columns - 1
-                    Dim cell As New XRect(Bounds.X + c * w, Bounds.Y + r * h, w, h)
+                    Dim w As Double = If(ColumnWidths Is Nothing, Bounds.Width / Columns, ColumnWidths(c))
+                    Dim cell As New XRect(x, Bounds.Y + r * h, w, h)
+                    x += w
                     If Border Then gfx.DrawRectangle(XPens.Black, cell)
                     Dim text As String = Nothing
                     If texts.TryGetValue(New Point(c, r), text) Then DrawText(gfx, text, cell)
@@ -164,7 +174,8 @@ Namespace Hos.CnDraw
                         Case "Text"
                             Add(layer, element, element.@Name, New CnText With {.Text = element.Value})
                         Case "List"
-                            Add(layer, element, element.@Name, New CnListField With {.Rows = CInt(element.@Rows), .Columns = CInt(element.@Columns)})
+                            Add(layer, element, element.@Name, New CnListField With {.Rows = CInt(element.@Rows), .Columns = CInt(element.@Columns), _
+                                .ColumnWidths = element.@ColumnWidths?.Split(","c).Select(AddressOf XmlConvert.ToDouble).ToArray()})
                         Case "Grid"
                             ' A grid of text objects named Prefix, column, then row in two digits.
                             For r As Integer = 0 To CInt(element.@Rows) - 1

@@ -14,35 +14,49 @@ Public Class CarePlanTable1Tests
     <Fact>
     Public Sub Table1_ShowsTheUserSavesAndPrintsThePdf()
         Run(Sub()
-                Dim frm As frmCarePlanCreate = OpenPlan(0, "btnPlan1")
+                ' The screen opens on table 1 with the first user
+                Dim frm As frmCarePlanCreate = ShowOwned(New frmCarePlanCreate(LoginInfo()))
+                Assert.True(frm.btnPlan1.Checked)
+                Assert.True(frm.pnlPlan1.Visible)
+                Assert.False(frm.pnlPlan3.Visible)
                 Assert.Equal("山田　太郎", frm.txtRiyosyaName1.Text)
                 Assert.Equal("要介護１", frm.cmbCareType.Text)
                 Assert.Equal("さくら居宅介護支援事業所", frm.txtOfficeName.Text)
                 Assert.Equal("山田　一郎", frm.spdEmergency_Sheet1.Cells(0, 0).Text)
                 Assert.Equal("045-333-4444", frm.spdEmergency_Sheet1.Cells(1, 3).Text)
 
+                Assert.True(frm.dtpNinteiDate.Checked)
+
+                ' A memo with a Return (a Mono TextBox inserts LF alone) stays one record of the file
                 WriteMemos(frm, "自宅で暮らしたい")
+                frm.txtFamilyMemo.Text = "長男と同居" & vbLf & "日中は独居"
                 frm.chkSingle.Checked = True
                 frm.rdoRefer.PerformClick()
+                frm.rdoDoing.PerformClick()
                 frm.btnSave.PerformClick()
                 Dim row As String() = Csv("Plan1Data.csv").Single()
-                Assert.Equal({"00001", "自宅で暮らしたい（本人）", "自宅で暮らしたい（家族）"}, row.Take(3))
+                Assert.Equal({"00001", "自宅で暮らしたい（本人）", "長男と同居|日中は独居"}, row.Take(3))
                 Assert.Equal({"1", "0", "0"}, row.Skip(5).Take(3))
-                Assert.Equal("1", row(10))
+                Assert.Equal({"1", "1"}, row.Skip(10).Take(2))
                 Assert.False(File.Exists(TodaysPdf(1, "00001")))
 
                 frm.btnPdf.PerformClick()
                 Dim text As String = PdfText(TodaysPdf(1, "00001"))
-                For Each expected As String In {"居宅サービス計画書（１）", "山田太郎", "自宅で暮らしたい（方針）", "紹介", "■一人暮らし",
-                                                 "介護花子", "さくら居宅介護支援事業所", "山田一郎", "長男", "045-333-4444"}
+                For Each expected As String In {"居宅サービス計画書（１）", "山田太郎", "日中は独居", "自宅で暮らしたい（方針）", "紹介", "申請中", "■一人暮らし",
+                                                 "令和6年3月15日", "介護花子", "さくら居宅介護支援事業所", "山田一郎", "長男", "045-333-4444"}
                     Assert.Contains(expected, text)
                 Next
 
+                ' Reopened, the plan keeps its lines and choices through a second save
                 frm.Close()
                 frm = OpenPlan(0, "btnPlan1")
-                Assert.Equal("自宅で暮らしたい（家族）", frm.txtFamilyMemo.Text)
+                Assert.Equal("長男と同居" & vbCrLf & "日中は独居", frm.txtFamilyMemo.Text)
                 Assert.True(frm.chkSingle.Checked)
                 Assert.True(frm.rdoRefer.Checked)
+                Assert.True(frm.rdoDoing.Checked)
+                frm.txtPolicy.Text = "見直し"
+                frm.btnSave.PerformClick()
+                Assert.Equal({"1", "1"}, Csv("Plan1Data.csv").Single().Skip(10).Take(2))
             End Sub)
     End Sub
 
