@@ -17,7 +17,7 @@ Public Class frmLicense
 
         Me.Text = Me.Text & "【居宅サービス計画書作成ツール Ver-" & Application.ProductVersion & "】"
         Me.ActiveControl = Me.txtLicense
-        btnExecute.Tag = 1
+        btnExecute.Tag = 0
 
     End Sub
 
@@ -144,7 +144,12 @@ Public Class frmLicense
             Exit Sub
         End If
 
-        Process.Start("http://license-server.example/index.html")
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            ' Mono（Linux）の関連付け起動は失敗するため、xdg-open で既定のブラウザを起動する
+            Process.Start(New ProcessStartInfo("xdg-open", "http://license-server.example/index.html") With {.UseShellExecute = False})
+        Else
+            Process.Start("http://license-server.example/index.html")
+        End If
 
     End Sub
 

@@ -56,13 +56,27 @@ Public Class StartAndLoginTests
     End Sub
 
     <Fact>
-    Public Sub Licence_RefusesAnEmptyKey()
-        Run(Sub()
-                Dim licence As New frmLicense
-                licence.Show()
-                Assert.Equal({"ライセンス番号を入力してください。"}, Messages(Sub() licence.btnExecute.PerformClick()))
-                Assert.Empty(Application.OpenForms.OfType(Of frmLogin))
-            End Sub)
+    Public Sub Licence_RefusesAnEmptyKeyAndEveryKeyTheLicenceServerRefuses()
+        ' The program's requests go to the licence server stand-in, as http_proxy sends them.
+        Dim server As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(ExeFolder, "LicenseServer.exe") & """") With {
+                                              .UseShellExecute = False, .RedirectStandardOutput = True})
+        Try
+            server.StandardOutput.ReadLine()
+            Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:18080")
+            Run(Sub()
+                    Dim licence As New frmLicense
+                    licence.Show()
+                    Assert.Equal({"ライセンス番号を入力してください。"}, Messages(Sub() licence.btnExecute.PerformClick()))
+                    licence.txtLicense.Text = "ABCDE-12345-FGHIJ"
+                    For i As Integer = 1 To 3
+                        Assert.Equal({"ライセンス認証に失敗しました。"}, Messages(Sub() licence.btnExecute.PerformClick()))
+                    Next
+                    Assert.Equal({"ライセンス認証に３回失敗した為、強制終了します。"}, Messages(Sub() licence.btnExecute.PerformClick()))
+                    Assert.Empty(Application.OpenForms.OfType(Of frmLogin))
+                End Sub)
+        Finally
+            server.Kill()
+        End Try
     End Sub
 
     <Fact>
