@@ -42,7 +42,7 @@ Partial Class frmSelectPeriod
         '
         Me.dtpStart.Format = System.Windows.Forms.DateTimePickerFormat.Long
         Me.dtpStart.Location = New System.Drawing.Point(130, 20)
-        Me.dtpStart.Size = New System.Drawing.Size(220, 24)
+        Me.dtpStart.Size = New System.Drawing.Size(340, 24)
         Me.dtpStart.Name = "dtpStart"
         Me.dtpStart.TabIndex = 1
         Me.Controls.Add(Me.dtpStart)
@@ -63,7 +63,7 @@ Partial Class frmSelectPeriod
         '
         Me.dtpEnd.Format = System.Windows.Forms.DateTimePickerFormat.Long
         Me.dtpEnd.Location = New System.Drawing.Point(130, 56)
-        Me.dtpEnd.Size = New System.Drawing.Size(220, 24)
+        Me.dtpEnd.Size = New System.Drawing.Size(340, 24)
         Me.dtpEnd.Name = "dtpEnd"
         Me.dtpEnd.TabIndex = 3
         Me.Controls.Add(Me.dtpEnd)
@@ -82,7 +82,7 @@ Partial Class frmSelectPeriod
         '
         Me.btnClear.Text = "クリア"
         Me.btnClear.DialogResult = System.Windows.Forms.DialogResult.Retry
-        Me.btnClear.Location = New System.Drawing.Point(125, 100)
+        Me.btnClear.Location = New System.Drawing.Point(187, 100)
         Me.btnClear.Size = New System.Drawing.Size(110, 32)
         Me.btnClear.Name = "btnClear"
         Me.btnClear.TabIndex = 5
@@ -92,7 +92,7 @@ Partial Class frmSelectPeriod
         '
         Me.btnCancel.Text = "キャンセル"
         Me.btnCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
-        Me.btnCancel.Location = New System.Drawing.Point(240, 100)
+        Me.btnCancel.Location = New System.Drawing.Point(365, 100)
         Me.btnCancel.Size = New System.Drawing.Size(110, 32)
         Me.btnCancel.Name = "btnCancel"
         Me.btnCancel.TabIndex = 6
@@ -102,7 +102,7 @@ Partial Class frmSelectPeriod
         '
         Me.AcceptButton = Me.btnOK
         Me.CancelButton = Me.btnCancel
-        Me.ClientSize = New System.Drawing.Size(365, 145)
+        Me.ClientSize = New System.Drawing.Size(485, 145)
         Me.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False

@@ -114,6 +114,7 @@ Namespace FarPoint.Win.Spread
         Private ReadOnly inputMaps As New Dictionary(Of InputMapMode, InputMap)
         Private ReadOnly zoomedFonts As New Dictionary(Of Font, Font)
         Private pending As Change = Change.Value
+        Private keyWithModifier As Keys = Keys.None
         Private _zoomFactor As Single = 1
 
         Public Event CellDoubleClick As EventHandler(Of CellClickEventArgs)
@@ -185,6 +186,16 @@ Namespace FarPoint.Win.Spread
             Return inputMaps(mode)
         End Function
 
+        ''' <summary>Select (and Tab) hands the focus on to the grid inside the control, once the form
+        ''' has it back from a message box; so does a click on a cell.</summary>
+        Protected Overrides Sub [Select](ByVal directed As Boolean, ByVal forward As Boolean)
+            BeginInvoke(New MethodInvoker(Sub() grid.Focus()))
+        End Sub
+
+        Private Sub grid_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles grid.MouseDown
+            If Not grid.ContainsFocus Then grid.Focus()
+        End Sub
+
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
             SuspendLayout()
         End Sub
@@ -248,6 +259,7 @@ Namespace FarPoint.Win.Spread
             Dim sheet As SheetView = ActiveSheet
             If sheet Is Nothing OrElse grid.ColumnCount = 0 Then Return
             grid.Font = Zoomed(Font)
+            grid.DefaultCellStyle.Font = grid.Font
             grid.RowHeadersVisible = sheet.RowHeader.Visible
             grid.RowHeadersWidth = Math.Max(4, CInt(sheet.RowHeader.Columns(0).Width * _zoomFactor))
             grid.ColumnHeadersVisible = sheet.ColumnHeader.Visible
@@ -392,8 +404,10 @@ Namespace FarPoint.Win.Spread
             If combo IsNot Nothing AndAlso text <> String.Empty AndAlso Not combo.Items.Contains(text) Then combo.Items.Add(text)
         End Sub
 
+        ''' <summary>Keys pressed with Ctrl or Alt start no edit, also when they come up after Ctrl or
+        ''' Alt: they go to the input maps.</summary>
         Private Sub grid_CellBeginEdit(ByVal sender As Object, ByVal e As DataGridViewCellCancelEventArgs) Handles grid.CellBeginEdit
-            e.Cancel = Not CanEdit(e.RowIndex, e.ColumnIndex)
+            e.Cancel = Not CanEdit(e.RowIndex, e.ColumnIndex) OrElse keyWithModifier <> Keys.None OrElse (Control.ModifierKeys And (Keys.Control Or Keys.Alt)) <> Keys.None
         End Sub
 
         Private Sub grid_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs) Handles grid.EditingControlShowing
@@ -402,10 +416,18 @@ Namespace FarPoint.Win.Spread
             editor.ImeMode = cell.ImeMode
             If TypeOf editor Is TextBox AndAlso TypeOf cell.CellType Is TextCellType Then
                 CType(editor, TextBox).MaxLength = CType(cell.CellType, TextCellType).MaxLength
+                CType(editor, TextBox).Multiline = CType(cell.CellType, TextCellType).Multiline
             ElseIf TypeOf editor Is ComboBox AndAlso TypeOf cell.CellType Is ComboBoxCellType Then
                 CType(editor, ComboBox).DropDownStyle = If(CType(cell.CellType, ComboBoxCellType).Editable, ComboBoxStyle.DropDown, ComboBoxStyle.DropDownList)
+                RemoveHandler CType(editor, ComboBox).SelectionChangeCommitted, AddressOf editor_Picked
+                AddHandler CType(editor, ComboBox).SelectionChangeCommitted, AddressOf editor_Picked
             End If
             RaiseEvent EditModeOn(Me, EventArgs.Empty)
+        End Sub
+
+        ''' <summary>A pick in a combo is in the cell at once: the edit ends when the pick is done.</summary>
+        Private Sub editor_Picked(ByVal sender As Object, ByVal e As EventArgs)
+            grid.BeginInvoke(New MethodInvoker(Sub() grid.EndEdit()))
         End Sub
 
         Private Sub grid_CellEndEdit(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles grid.CellEndEdit
@@ -419,6 +441,13 @@ Namespace FarPoint.Win.Spread
                 Dim anchor As Point = AnchorOf(grid.CurrentCell.RowIndex, grid.CurrentCell.ColumnIndex)
                 ActiveSheet.SetActive(anchor.Y, anchor.X)
             End If
+        End Sub
+
+        ''' <summary>A click on a cell under a span makes the span's own cell the current one.</summary>
+        Private Sub grid_CellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles grid.CellClick
+            If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
+            Dim anchor As Point = AnchorOf(e.RowIndex, e.ColumnIndex)
+            If anchor <> New Point(e.ColumnIndex, e.RowIndex) Then grid.CurrentCell = grid(anchor.X, anchor.Y)
         End Sub
 
         Private Sub grid_CellDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles grid.CellDoubleClick
@@ -509,12 +538,21 @@ Namespace FarPoint.Win.Spread
 
         ''' <summary>The grid's keys reach the KeyDown event first, then the input maps.</summary>
         Private Sub grid_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles grid.KeyDown
+            keyWithModifier = If(e.Control OrElse e.Alt, e.KeyCode, Keys.None)
             OnKeyDown(e)
             If Not e.Handled Then e.Handled = RunInputMap(e.KeyData, InputMapMode.WhenFocused) OrElse RunInputMap(e.KeyData, InputMapMode.WhenAncestorOfFocused)
         End Sub
 
+        Private Sub grid_KeyUp(ByVal sender As Object, ByVal e As KeyEventArgs) Handles grid.KeyUp
+            If e.KeyCode = keyWithModifier Then keyWithModifier = Keys.None
+        End Sub
+
+        ''' <summary>In a multi-line cell Ctrl+Enter adds a line; Enter ends the edit.</summary>
         Private Sub editor_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles editor.KeyDown
-            If RunInputMap(e.KeyData, InputMapMode.WhenAncestorOfFocused) Then
+            If e.KeyData = (Keys.Control Or Keys.Enter) AndAlso TypeOf editor Is TextBox AndAlso CType(editor, TextBox).Multiline Then
+                CType(editor, TextBox).SelectedText = vbCrLf
+                e.SuppressKeyPress = True
+            ElseIf RunInputMap(e.KeyData, InputMapMode.WhenAncestorOfFocused) Then
                 e.Handled = True
                 e.SuppressKeyPress = True
             End If
