@@ -10,7 +10,7 @@ Imports System.Text
 
 Module LicenseServer
 
-    Public Const Port As Integer = 18080
+    Private Const Port As Integer = 18080
     Private Const KeyFile As String = "http://license-server.example/license/ProCarePlanNeo.key"
 
     Sub Main()
