@@ -97,5 +97,7 @@ Public Class clsMain
             End If
 
         End If
+        ' Keeps the named mutex open until the program ends, so a second start still finds it.
+        GC.KeepAlive(mutx)
     End Sub
 End Class

@@ -4,7 +4,7 @@ Imports System.IO
 Public Class frmCareManager
 
     ''' <summary>
-    ''' Set by text changes once loading is done; checked before any action that would discard the
+    ''' Set by field changes once loading is done; checked before any action that would discard the
     ''' edit.
     ''' </summary>
     Private bolModifyFlag As Boolean = False
@@ -641,9 +641,11 @@ Public Class frmCareManager
     ''' <remarks></remarks>
     Private Sub ComTextChange_Validated(ByVal sender As Object, _
                                         ByVal e As System.EventArgs) Handles _
-                                        TextBox3.TextChanged, TextBox1.TextChanged
+                                        TextBox3.TextChanged, TextBox1.TextChanged, _
+                                        TextBox2.TextChanged, cmbOfficeNum.SelectedIndexChanged
 
-        ' Only the password and name boxes are wired to this handler.
+        ' Every editable field is wired to this handler: password, registration number, name and
+        ' office.
         If Me.Tag = 1 Then
             bolModifyFlag = True
         End If
@@ -690,9 +692,13 @@ Public Class frmCareManager
         ' Clears the selection so the blank fields are not tied to an existing row.
         lvSearchItem.SelectedItems.Clear()
 
-        ' The new ID is the current row count, zero-padded to five digits; with 3 rows the new
-        ' entry gets "00003".
-        TextBox0.Text = lvSearchItem.Items.Count.ToString("#00000")
+        ' The new ID is one more than the highest ID in the list, zero-padded to five digits, so
+        ' it stays unique after a row other than the last was deleted.
+        Dim intMaxID As Integer = -1
+        For Each hItem As ListViewItem In lvSearchItem.Items
+            intMaxID = Math.Max(intMaxID, CInt(hItem.Text))
+        Next
+        TextBox0.Text = (intMaxID + 1).ToString("#00000")
 
         For i As Integer = 0 To txtArrayControl.Length - 1
             If i > 0 Then

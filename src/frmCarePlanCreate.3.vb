@@ -142,6 +142,7 @@ Partial Public Class frmCarePlanCreate
     Private Sub Set_PlanRadioSetColor(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPlan1.CheckedChanged, btnPlan2.CheckedChanged, btnPlan3.CheckedChanged
         ' sender is late-bound, so this needs Option Strict Off and a sender that has Checked,
         ' BackColor and Font. Only the three plan buttons are wired to it.
+        Dim fntOld As Font = sender.Font
         If sender.Checked = False Then
             sender.BackColor = Color.Empty
             sender.Font = New Font("ＭＳ ゴシック", 16, FontStyle.Regular)
@@ -149,6 +150,8 @@ Partial Public Class frmCarePlanCreate
             sender.BackColor = Color.LightCyan
             sender.Font = New Font("ＭＳ ゴシック", 16, FontStyle.Bold)
         End If
+        ' The replaced font is the button's own, so it is released here.
+        fntOld.Dispose()
     End Sub
     ''' <summary>
     ''' RadioButtonが選択されたときにBackColorを設定します。

@@ -191,6 +191,7 @@ Partial Public Class frmCarePlanCreate
                 spdPlan2.ActiveSheet.Cells(e.Row, e.Column).Text = String.Empty
                 bolModifyFlag = True
             End If
+            frmPeriod.Dispose()
         End If
     End Sub
     ''' <summary>
@@ -242,8 +243,9 @@ Partial Public Class frmCarePlanCreate
                         spdPlan2.ActiveSheet.Cells(e.Row, 9).Value = 0
                         spdPlan2.ActiveSheet.Cells(e.Row, 9).Text = String.Empty
                     End If
+                    dlg.Dispose()
                 Else
-                    spdPlan2.ActiveSheet.Cells(e.Row, 7).Value = False
+                    spdPlan2.ActiveSheet.Cells(e.Row, 7).Value = isSel
                     spdPlan2.ActiveSheet.Cells(e.Row, 9).Value = 0
                     spdPlan2.ActiveSheet.Cells(e.Row, 9).Text = String.Empty
                 End If
@@ -285,6 +287,16 @@ Partial Public Class frmCarePlanCreate
 
                 If selRange.ColumnCount = -1 Then
                     selRange.ColumnCount = spdPlan2.ActiveSheet.ColumnCount
+                End If
+
+                ' A Row of -1 means whole columns are selected, so the range is widened to every
+                ' row.
+                If selRange.Row = -1 Then
+                    selRange.Row = 0
+                End If
+
+                If selRange.RowCount = -1 Then
+                    selRange.RowCount = spdPlan2.ActiveSheet.RowCount
                 End If
 
                 StartRowIndex = selRange.Row

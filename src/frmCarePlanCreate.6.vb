@@ -207,18 +207,21 @@ Partial Public Class frmCarePlanCreate
                     listHidden.Items.Item(intSaveRowIndx) = itemFac
                 End If
 
-                Call subSaveListView(strFileName)
+                If subSaveListView(strFileName) = False Then
+                    MessageBox.Show(Me, "データの保存に失敗しました。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Exit Sub
+                End If
 
             Finally
                 Me.Enabled = True
             End Try
             ' The snapshot is retaken only after a completed save, so GetControlModified returns
-            ' False until the plan 1 fields change again. An exception or a failed print skips
-            ' this, and the screen still counts as modified.
+            ' False until the plan 1 fields change again. An exception, a failed print or a failed
+            ' write skips this, and the screen still counts as modified.
             Call getDiffDisplay(strPreRiyosyaInfo)
             bolModifyFlag = False
         Catch ex As Exception
-
+            MessageBox.Show(Me, "データの保存に失敗しました。" & vbCrLf & ex.Message, "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 

@@ -54,6 +54,13 @@ Partial Public Class frmCarePlanCreate
                 If (r.ColumnCount = -1) Then
                     r.ColumnCount = spdPlan3.ActiveSheet.ColumnCount
                 End If
+                ' A Row of -1 means whole columns were picked, so the range is widened to every row.
+                If (r.Row = -1) Then
+                    r.Row = 0
+                End If
+                If (r.RowCount = -1) Then
+                    r.RowCount = spdPlan3.ActiveSheet.RowCount
+                End If
 
                 intRowBgn = r.Row
                 intRowEd = r.Row + r.RowCount
@@ -113,6 +120,12 @@ Partial Public Class frmCarePlanCreate
             If (r.ColumnCount = -1) Then
                 r.ColumnCount = spdPlan3.ActiveSheet.ColumnCount
             End If
+            If (r.Row = -1) Then
+                r.Row = 0
+            End If
+            If (r.RowCount = -1) Then
+                r.RowCount = spdPlan3.ActiveSheet.RowCount
+            End If
 
             intRowBgn = r.Row
             intRowEd = r.Row + r.RowCount
@@ -163,6 +176,12 @@ Partial Public Class frmCarePlanCreate
             End If
             If (r.ColumnCount = -1) Then
                 r.ColumnCount = spdPlan3.ActiveSheet.ColumnCount
+            End If
+            If (r.Row = -1) Then
+                r.Row = 0
+            End If
+            If (r.RowCount = -1) Then
+                r.RowCount = spdPlan3.ActiveSheet.RowCount
             End If
 
             intRowBgn = r.Row
@@ -748,7 +767,7 @@ Partial Public Class frmCarePlanCreate
                 txtFamilyMemo.Clear()
                 txtOpinion.Clear()
                 txtPolicy.Clear()
-                bolModifyFlag = False
+                bolModifyFlag = True
             End If
         End If
 

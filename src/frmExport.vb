@@ -118,6 +118,7 @@ Public Class frmExport
 
     Private Sub Set_PlanRadioSetColor(sender As Object,e As EventArgs) Handles rdoCsv.CheckedChanged,rdoAll.CheckedChanged,rdoPdf.CheckedChanged
         ' The uncheck event of the previous selection resets its style.
+        Dim fntOld As Font = sender.Font
         If sender.Checked = False Then
             'チェックONになっていない場合
             sender.BackColor = Color.Empty
@@ -130,6 +131,9 @@ Public Class frmExport
             sender.ForeColor = Color.Black
             sender.Font = New Font("ＭＳ ゴシック", 14.25!, FontStyle.Bold)
         End If
+        ' The replaced font is released unless it is the group box's, which the button uses
+        ' until its first change.
+        If fntOld IsNot sender.Parent.Font Then fntOld.Dispose()
     End Sub
 
 
@@ -215,6 +219,7 @@ Public Class frmExport
             End If
         Finally
             Me.Cursor = Cursors.Default
+            fld.Dispose()
         End Try
     End Sub
 

@@ -78,6 +78,7 @@ Public Class frmImport
 
         ' This fires for both the button being cleared and the one being checked, so only the
         ' checked option stays highlighted and bold.
+        Dim fntOld As System.Drawing.Font = sender.Font
         If sender.Checked = False Then
             sender.BackColor = System.Drawing.Color.Empty
             sender.ForeColor = System.Drawing.Color.Empty
@@ -87,6 +88,9 @@ Public Class frmImport
             sender.ForeColor = System.Drawing.Color.Black
             sender.Font = New System.Drawing.Font("ＭＳ ゴシック", 14.25, System.Drawing.FontStyle.Bold)
         End If
+        ' The replaced font is released unless it is the group box's, which the button uses
+        ' until its first change.
+        If fntOld IsNot sender.Parent.Font Then fntOld.Dispose()
 
     End Sub
 
@@ -174,6 +178,7 @@ Public Class frmImport
             End If
         Finally
             Me.Cursor = System.Windows.Forms.Cursors.Default
+            fdlg.Dispose()
         End Try
 
     End Sub

@@ -42,6 +42,20 @@ Public Class CareManagerTests
     End Sub
 
     <Fact>
+    Public Sub AddNew_AfterAnEarlierRowWasDeleted_TakesAnUnusedID()
+        File.AppendAllLines(Path.Combine(DataFolder, "CareManager.csv"), {"00001,aaaaa,11111111,一郎,0001", "00002,bbbbb,22222222,二郎,0002"}, Text.Encoding.GetEncoding("shift_jis"))
+        Run(Sub()
+                Dim frm As frmCareManager = ShowOwned(New frmCareManager)
+                frm.btnDelete.PerformClick()
+                frm.lvSearchItem.Items(1).Selected = True
+                Raise(frm.lvSearchItem, "OnClick", EventArgs.Empty)
+                Messages(Sub() frm.btnSaveAs.PerformClick(), DialogResult.Yes)
+                frm.btnAddNew.PerformClick()
+                Assert.Equal("00003", frm.TextBox0.Text)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Save_RefusesWrongLengthsForbiddenCharactersAndNoOffice()
         Run(Sub()
                 Dim frm As frmCareManager = ShowOwned(New frmCareManager)
@@ -67,6 +81,13 @@ Public Class CareManagerTests
         Run(Sub()
                 Dim frm As frmCareManager = ShowOwned(New frmCareManager)
                 frm.btnChange.PerformClick()
+                ' Each editable field counts: registration number, office, then name
+                frm.TextBox2.Text = "99999999"
+                Assert.Equal({"処理中のデータが破棄されます。よろしいですか？"}, Messages(Sub() Raise(frm.lvSearchItem, "OnClick", EventArgs.Empty), DialogResult.Yes))
+                Assert.Equal("12345678", frm.TextBox2.Text)
+                frm.cmbOfficeNum.SelectedIndex = 1
+                Assert.Equal({"処理中のデータが破棄されます。よろしいですか？"}, Messages(Sub() frm.Close(), DialogResult.No))
+                Messages(Sub() Raise(frm.lvSearchItem, "OnClick", EventArgs.Empty), DialogResult.Yes)
                 frm.TextBox3.Text = "変更中"
                 Assert.Equal({"処理中のデータが破棄されます。よろしいですか？"}, Messages(Sub() frm.Close(), DialogResult.No))
                 Assert.True(frm.Visible)

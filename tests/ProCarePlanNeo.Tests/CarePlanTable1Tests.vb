@@ -103,6 +103,10 @@ Public Class CarePlanTable1Tests
         Run(Sub()
                 Dim frm As frmCarePlanCreate = OpenPlan(0, "btnPlan1")
                 frm.txtRiyosyaMemo.Text = "書きかけ"
+                ' A save that can't write its file says so, and the edit stays unsaved
+                Directory.CreateDirectory(Path.Combine(DataFolder, "Plan1Data.csv"))
+                Assert.StartsWith("データの保存に失敗しました。", Messages(Sub() frm.btnSave.PerformClick()).Single())
+                Directory.Delete(Path.Combine(DataFolder, "Plan1Data.csv"))
                 Assert.Equal({"処理中のデータが破棄されます。よろしいですか？"}, Messages(Sub() ClickUser(frm, 1), DialogResult.No))
                 Assert.Equal("山田　太郎", frm.txtRiyosyaName1.Text)
                 Assert.Equal("書きかけ", frm.txtRiyosyaMemo.Text)
