@@ -100,7 +100,7 @@ Public Class frmCareManager
 
         bolModifyFlag = False
 
-        btnSaveAs.Tag = 0
+        btnSaveAs.Tag = intRecModeReadon
         btnSaveAs.Enabled = False
 
         ' Needs at least one row in CareManager.csv; an empty list throws here. Delete refuses to
@@ -319,9 +319,8 @@ Public Class frmCareManager
                 ' displayed name.
                 cmbOfficeNum.SelectedValue = lvSearchItem.Items(lvSearchItem.SelectedItems(0).Index).SubItems(i).Text
 
-                ' Tag 0 (initial view) and 3 (delete) show the row locked; 1 and 2 make it
-                ' editable. These values match the mode constants.
-                If btnSaveAs.Tag = 0 Or btnSaveAs.Tag = 3 Then
+                ' The view and delete modes show the row locked; add and update make it editable.
+                If btnSaveAs.Tag = intRecModeReadon Or btnSaveAs.Tag = intRecModeDelete Then
                     cmbOfficeNum.Enabled = False
                     cmbOfficeNum.TabStop = False
                 Else
@@ -332,7 +331,7 @@ Public Class frmCareManager
                 txtArrayControl(i).Text = lvSearchItem.Items(lvSearchItem.SelectedItems(0).Index).SubItems(i).Text
                 ' Index 0 is the ID and always stays read-only.
                 If i > 0 Then
-                    If btnSaveAs.Tag = 0 Or btnSaveAs.Tag = 3 Then
+                    If btnSaveAs.Tag = intRecModeReadon Or btnSaveAs.Tag = intRecModeDelete Then
                         txtArrayControl(i).ReadOnly = True
                         txtArrayControl(i).TabStop = False
                     Else
@@ -343,7 +342,7 @@ Public Class frmCareManager
             End If
         Next i
 
-        If btnSaveAs.Tag = 0 Or btnSaveAs.Tag = 3 Then
+        If btnSaveAs.Tag = intRecModeReadon Or btnSaveAs.Tag = intRecModeDelete Then
             Call lvSearchItem.Focus()
         Else
             Call TextBox1.Focus()
@@ -429,18 +428,18 @@ Public Class frmCareManager
             ' SelectedValue.
             strWrite(4) = CType(cmbOfficeNum.SelectedValue, String)
 
-            If btnSaveAs.Tag = 1 Then
+            If btnSaveAs.Tag = intRecModeAddnew Then
                 ListView1 = New ListViewItem(strWrite)
                 Call lvSearchItem.Items.Add(ListView1)
             End If
 
-            If btnSaveAs.Tag = 2 Then
+            If btnSaveAs.Tag = intRecModeUpdate Then
                 ListView2 = New ListViewItem(strWrite)
                 ' Replaces the selected row in place, so its position and ID stay the same.
                 lvSearchItem.Items.Item(lvSearchItem.SelectedItems(0).Index) = ListView2
             End If
 
-            If btnSaveAs.Tag = 3 Then
+            If btnSaveAs.Tag = intRecModeDelete Then
 
                 ' Keeps at least one row in the list, because load and mode switches select
                 ' Items(0). Exits before anything is written.
@@ -459,9 +458,9 @@ Public Class frmCareManager
 
             ' The flag is already cleared, so re-entering the same mode resets the form without a
             ' discard prompt.
-            If btnSaveAs.Tag = 1 Then Call btnAddNew_Click(btnAddNew, New System.EventArgs())
-            If btnSaveAs.Tag = 2 Then Call btnChange_Click(btnChange, New System.EventArgs())
-            If btnSaveAs.Tag = 3 Then Call btnDelete_Click(btnDelete, New System.EventArgs())
+            If btnSaveAs.Tag = intRecModeAddnew Then Call btnAddNew_Click(btnAddNew, New System.EventArgs())
+            If btnSaveAs.Tag = intRecModeUpdate Then Call btnChange_Click(btnChange, New System.EventArgs())
+            If btnSaveAs.Tag = intRecModeDelete Then Call btnDelete_Click(btnDelete, New System.EventArgs())
 
         End If
 
@@ -712,7 +711,7 @@ Public Class frmCareManager
         cmbOfficeNum.Enabled = True
         cmbOfficeNum.TabStop = True
 
-        btnSaveAs.Tag = 1
+        btnSaveAs.Tag = intRecModeAddnew
         btnSaveAs.Text = "登録実行"
 
         TextBox1.Focus()
@@ -771,7 +770,7 @@ Public Class frmCareManager
             End If
         Next
 
-        btnSaveAs.Tag = 2
+        btnSaveAs.Tag = intRecModeUpdate
         btnSaveAs.Text = "更新実行"
 
         ' Reloads the selected row with the editable state of update mode.
@@ -831,7 +830,7 @@ Public Class frmCareManager
             End If
         Next
 
-        btnSaveAs.Tag = 3
+        btnSaveAs.Tag = intRecModeDelete
         btnSaveAs.Text = "削除実行"
 
         lvSearchItem_Click(lvSearchItem, New System.EventArgs())

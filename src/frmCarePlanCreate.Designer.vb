@@ -1004,7 +1004,7 @@ Partial Class frmCarePlanCreate
         Me.spdPlan2_Sheet1.Reset()
         Me.spdPlan2_Sheet1.SheetName = "Sheet1"
         Me.spdPlan2_Sheet1.ReferenceStyle = FarPoint.Win.Spread.Model.ReferenceStyle.R1C1
-        Me.spdPlan2_Sheet1.ColumnCount = SPRED3_DEF_ROW_HEIGHT
+        Me.spdPlan2_Sheet1.ColumnCount = 12
         Me.spdPlan2_Sheet1.ColumnHeader.RowCount = 2
         Me.spdPlan2_Sheet1.ColumnFooter.RowCount = 0
         Me.spdPlan2_Sheet1.RowCount = 25
@@ -1100,7 +1100,7 @@ Partial Class frmCarePlanCreate
         Me.dtpMakeDate2.CustomFormat = ""
         Me.dtpMakeDate2.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.dtpMakeDate2.Format = System.Windows.Forms.DateTimePickerFormat.Custom
-        Me.dtpMakeDate2.Location = New System.Drawing.Point(440, SPRED3_DEF_ROW_HEIGHT)
+        Me.dtpMakeDate2.Location = New System.Drawing.Point(440, 12)
         Me.dtpMakeDate2.MinDate = New Date(1900, 1, 1, 0, 0, 0, 0)
         Me.dtpMakeDate2.Name = "dtpMakeDate2"
         Me.dtpMakeDate2.Size = New System.Drawing.Size(160, 22)
@@ -1304,7 +1304,7 @@ Partial Class frmCarePlanCreate
         Me.dtpMakeDate3.CustomFormat = ""
         Me.dtpMakeDate3.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.dtpMakeDate3.Format = System.Windows.Forms.DateTimePickerFormat.Custom
-        Me.dtpMakeDate3.Location = New System.Drawing.Point(440, SPRED3_DEF_ROW_HEIGHT)
+        Me.dtpMakeDate3.Location = New System.Drawing.Point(440, 12)
         Me.dtpMakeDate3.MinDate = New Date(1900, 1, 1, 0, 0, 0, 0)
         Me.dtpMakeDate3.Name = "dtpMakeDate3"
         Me.dtpMakeDate3.Size = New System.Drawing.Size(160, 22)

@@ -42,7 +42,7 @@ Partial Public Class frmCarePlanCreate
 
             ' 48 rows give two rows per hour for 24 hours, from 4:00 to 3:00 the next day.
             .RowCount = 48
-            .ColumnCount = 8
+            .ColumnCount = SPRED_WEEK_MAX_COL
 
             For c = 0 To .ColumnCount - 1
                 .Columns(c).Visible = True
@@ -51,7 +51,7 @@ Partial Public Class frmCarePlanCreate
             Dim TmpType As TextCellType
             Dim myBorder As ComplexBorder
             For r = 0 To .RowCount - 1
-                .Rows(r).Height = 12
+                .Rows(r).Height = SPRED3_DEF_ROW_HEIGHT
                 For c = 0 To .ColumnCount - 1
                     TmpType = New TextCellType
                     TmpType.Multiline = False
@@ -84,21 +84,21 @@ Partial Public Class frmCarePlanCreate
                 .ColumnHeader.Columns(c).HorizontalAlignment = CellHorizontalAlignment.Center
                 ' Column 7 holds the daily activities text and is wider than the seven day
                 ' columns.
-                If c = 7 Then
+                If c = SPRED_INDEX_W_REM Then
                     .ColumnHeader.Columns(c).Width = 180
                 Else
                     .ColumnHeader.Columns(c).Width = 125
                 End If
             Next c
 
-            .ColumnHeader.Cells(0, 0).Text = "月"
-            .ColumnHeader.Cells(0, 1).Text = "火"
-            .ColumnHeader.Cells(0, 2).Text = "水"
-            .ColumnHeader.Cells(0, 3).Text = "木"
-            .ColumnHeader.Cells(0, 4).Text = "金"
-            .ColumnHeader.Cells(0, 5).Text = "土"
-            .ColumnHeader.Cells(0, 6).Text = "日"
-            .ColumnHeader.Cells(0, 7).Text = "主な日常生活上の活動"
+            .ColumnHeader.Cells(0, SPRED_INDEX_W_MON).Text = "月"
+            .ColumnHeader.Cells(0, SPRED_INDEX_W_TUE).Text = "火"
+            .ColumnHeader.Cells(0, SPRED_INDEX_W_WED).Text = "水"
+            .ColumnHeader.Cells(0, SPRED_INDEX_W_THU).Text = "木"
+            .ColumnHeader.Cells(0, SPRED_INDEX_W_FRI).Text = "金"
+            .ColumnHeader.Cells(0, SPRED_INDEX_W_SAT).Text = "土"
+            .ColumnHeader.Cells(0, SPRED_INDEX_W_SUN).Text = "日"
+            .ColumnHeader.Cells(0, SPRED_INDEX_W_REM).Text = "主な日常生活上の活動"
             .RowHeader.Columns(0).Font = headfont12
             .RowHeader.Columns(0).Width = 50
             .RowHeader.Columns(0).HorizontalAlignment = CellHorizontalAlignment.Right
@@ -144,7 +144,7 @@ Partial Public Class frmCarePlanCreate
         strStartDate = String.Empty
         strEndDate = String.Empty
 
-        If e.Column = 3 Or e.Column = 5 Or e.Column = 11 Then
+        If e.Column = SPRED_INDEX_C_STRBT Or e.Column = SPRED_INDEX_C_SHOBT Or e.Column = SPRED_INDEX_C_SERBT Then
             Dim strDateWareki As String
             strDateWareki = spdPlan2.ActiveSheet.Cells(e.Row, e.Column).Text
             If strDateWareki.Length > 0 Then
@@ -174,16 +174,16 @@ Partial Public Class frmCarePlanCreate
                 ' as it was.
                 If strStartDate.Length > 0 And strEndDate.Length > 0 Then
                     spdPlan2.ActiveSheet.Cells(e.Row, e.Column).Text = strStartDate + "～" & vbCrLf & strEndDate
-                    If e.Column = 3 Then
+                    If e.Column = SPRED_INDEX_C_STRBT Then
                         ' Column 3 is copied to every fifth row below the edited one, down to the
                         ' last row.
-                        For r As Integer = e.Row + 5 To spdPlan2.ActiveSheet.RowCount - 1 Step 5
+                        For r As Integer = e.Row + SPRED_CELL_DEFAULT_SPAN To spdPlan2.ActiveSheet.RowCount - 1 Step SPRED_CELL_DEFAULT_SPAN
                             spdPlan2.ActiveSheet.Cells(r, e.Column).Text = spdPlan2.ActiveSheet.Cells(e.Row, e.Column).Text
                         Next
                     End If
-                    If e.Column = 5 Then
+                    If e.Column = SPRED_INDEX_C_SHOBT Then
                         ' Column 11 follows column 5, so setting column 5 overwrites it.
-                        spdPlan2.ActiveSheet.Cells(e.Row, 11).Text = spdPlan2.ActiveSheet.Cells(e.Row, e.Column).Text
+                        spdPlan2.ActiveSheet.Cells(e.Row, SPRED_INDEX_C_SERBT).Text = spdPlan2.ActiveSheet.Cells(e.Row, e.Column).Text
                     End If
                     bolModifyFlag = True
                 End If
@@ -200,15 +200,15 @@ Partial Public Class frmCarePlanCreate
     ''' </summary>
     Private Sub spdPlan2_EditChange(ByVal sender As System.Object, ByVal e As FarPoint.Win.Spread.EditorNotifyEventArgs) Handles spdPlan2.EditChange
         bolModifyFlag = True
-        If e.Column = 8 Then
+        If e.Column = SPRED_INDEX_C_SKIND Then
             ' An empty service resets the flag in column 7 and both the value and the text of
             ' columns 8 and 9.
-            If spdPlan2.ActiveSheet.Cells(e.Row, 8).Text = String.Empty Then
-                spdPlan2.ActiveSheet.Cells(e.Row, 7).Value = False
-                spdPlan2.ActiveSheet.Cells(e.Row, 8).Value = 0
-                spdPlan2.ActiveSheet.Cells(e.Row, 8).Text = String.Empty
-                spdPlan2.ActiveSheet.Cells(e.Row, 9).Value = 0
-                spdPlan2.ActiveSheet.Cells(e.Row, 9).Text = String.Empty
+            If spdPlan2.ActiveSheet.Cells(e.Row, SPRED_INDEX_C_SKIND).Text = String.Empty Then
+                spdPlan2.ActiveSheet.Cells(e.Row, SPRED_INDEX_C_KYUHU).Value = False
+                spdPlan2.ActiveSheet.Cells(e.Row, SPRED_INDEX_C_SKIND).Value = 0
+                spdPlan2.ActiveSheet.Cells(e.Row, SPRED_INDEX_C_SKIND).Text = String.Empty
+                spdPlan2.ActiveSheet.Cells(e.Row, SPRED_INDEX_C_SJIGY).Value = 0
+                spdPlan2.ActiveSheet.Cells(e.Row, SPRED_INDEX_C_SJIGY).Text = String.Empty
             Else
                 Dim isSel As Boolean = False
                 Dim isNeedDetail As Boolean = False
@@ -216,15 +216,15 @@ Partial Public Class frmCarePlanCreate
                 For i As Integer = 0 To listHidden.Items.Count - 1
                     ' The loop does not stop on a match, so the last matching row decides. With no
                     ' match, both flags stay False.
-                    If spdPlan2.ActiveSheet.Cells(e.Row, 8).Value = listHidden.Items(i).SubItems(0).Text Then
+                    If spdPlan2.ActiveSheet.Cells(e.Row, SPRED_INDEX_C_SKIND).Value = listHidden.Items(i).SubItems(0).Text Then
                         ' CBool throws if these columns hold text that cannot convert to Boolean.
                         isSel = CBool(listHidden.Items(i).SubItems(2).Text)
                         isNeedDetail = CBool(listHidden.Items(i).SubItems(3).Text)
                     End If
                 Next
-                spdPlan2.ActiveSheet.Cells(e.Row, 7).Value = isSel
-                spdPlan2.ActiveSheet.Cells(e.Row, 9).Value = 0
-                spdPlan2.ActiveSheet.Cells(e.Row, 9).Text = String.Empty
+                spdPlan2.ActiveSheet.Cells(e.Row, SPRED_INDEX_C_KYUHU).Value = isSel
+                spdPlan2.ActiveSheet.Cells(e.Row, SPRED_INDEX_C_SJIGY).Value = 0
+                spdPlan2.ActiveSheet.Cells(e.Row, SPRED_INDEX_C_SJIGY).Text = String.Empty
                 If isNeedDetail Then
                     Dim dlg As New frmSelectOffice
                     dlg.txtSelectName.Text = spdPlan2.ActiveSheet.ActiveCell.Text
@@ -232,22 +232,22 @@ Partial Public Class frmCarePlanCreate
                     ' OK stores the chosen service and provider. Yes clears the row's service
                     ' columns. Any other result keeps the master flag with no provider.
                     If dr = Windows.Forms.DialogResult.OK Then
-                        spdPlan2.ActiveSheet.Cells(e.Row, 7).Value = isSel
-                        spdPlan2.ActiveSheet.Cells(e.Row, 8).Value = dlg.cmbServiceType.SelectedValue
-                        spdPlan2.ActiveSheet.Cells(e.Row, 9).Value = dlg.txtSelectCode.Text
-                        spdPlan2.ActiveSheet.Cells(e.Row, 9).Text = dlg.txtSelectName.Text
+                        spdPlan2.ActiveSheet.Cells(e.Row, SPRED_INDEX_C_KYUHU).Value = isSel
+                        spdPlan2.ActiveSheet.Cells(e.Row, SPRED_INDEX_C_SKIND).Value = dlg.cmbServiceType.SelectedValue
+                        spdPlan2.ActiveSheet.Cells(e.Row, SPRED_INDEX_C_SJIGY).Value = dlg.txtSelectCode.Text
+                        spdPlan2.ActiveSheet.Cells(e.Row, SPRED_INDEX_C_SJIGY).Text = dlg.txtSelectName.Text
                     ElseIf dr = Windows.Forms.DialogResult.Yes Then
-                        spdPlan2.ActiveSheet.Cells(e.Row, 7).Value = False
-                        spdPlan2.ActiveSheet.Cells(e.Row, 8).Value = 0
-                        spdPlan2.ActiveSheet.Cells(e.Row, 8).Text = String.Empty
-                        spdPlan2.ActiveSheet.Cells(e.Row, 9).Value = 0
-                        spdPlan2.ActiveSheet.Cells(e.Row, 9).Text = String.Empty
+                        spdPlan2.ActiveSheet.Cells(e.Row, SPRED_INDEX_C_KYUHU).Value = False
+                        spdPlan2.ActiveSheet.Cells(e.Row, SPRED_INDEX_C_SKIND).Value = 0
+                        spdPlan2.ActiveSheet.Cells(e.Row, SPRED_INDEX_C_SKIND).Text = String.Empty
+                        spdPlan2.ActiveSheet.Cells(e.Row, SPRED_INDEX_C_SJIGY).Value = 0
+                        spdPlan2.ActiveSheet.Cells(e.Row, SPRED_INDEX_C_SJIGY).Text = String.Empty
                     End If
                     dlg.Dispose()
                 Else
-                    spdPlan2.ActiveSheet.Cells(e.Row, 7).Value = isSel
-                    spdPlan2.ActiveSheet.Cells(e.Row, 9).Value = 0
-                    spdPlan2.ActiveSheet.Cells(e.Row, 9).Text = String.Empty
+                    spdPlan2.ActiveSheet.Cells(e.Row, SPRED_INDEX_C_KYUHU).Value = isSel
+                    spdPlan2.ActiveSheet.Cells(e.Row, SPRED_INDEX_C_SJIGY).Value = 0
+                    spdPlan2.ActiveSheet.Cells(e.Row, SPRED_INDEX_C_SJIGY).Text = String.Empty
                 End If
             End If
         End If
@@ -311,7 +311,7 @@ Partial Public Class frmCarePlanCreate
                 For colindex As Integer = StartColIndex To EndColIndex - 1
                     spdPlan2.ActiveSheet.Cells(rIndex, colindex).Text = String.Empty
                     ' Columns 0 and 7 also get Value set to False, not just their text cleared.
-                    If colindex = 0 Or colindex = 7 Then
+                    If colindex = SPRED_INDEX_C_RECFG Or colindex = SPRED_INDEX_C_KYUHU Then
                         spdPlan2.ActiveSheet.Cells(rIndex, colindex).Value = False
                     End If
                 Next

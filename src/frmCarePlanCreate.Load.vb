@@ -154,13 +154,13 @@ Partial Public Class frmCarePlanCreate
         dtpMakeDate2.Value = Now
         With spdPlan2_Sheet1
             For i = 0 To .RowCount - 1
-                .Rows(i).Height = 26
+                .Rows(i).Height = SPRED2_DEF_ROW_HEIGHT
 
                 For j = 0 To .ColumnCount - 1
                     .Cells(i, j).Text = String.Empty
                     ' Columns 0 and 7 hold Boolean values. Setting Value after clearing Text
                     ' leaves them False rather than empty.
-                    If j = 0 Or j = 7 Then
+                    If j = SPRED_INDEX_C_RECFG Or j = SPRED_INDEX_C_KYUHU Then
                         .Cells(i, j).Value = False
                     End If
                 Next j
@@ -178,7 +178,7 @@ Partial Public Class frmCarePlanCreate
             For k = 0 To .RowCount - 1
                 ' This sheet uses 12-point-high rows, against 26 on the plan 2 sheet. Every cell's
                 ' back colour is reset to white.
-                .Rows(k).Height = 12
+                .Rows(k).Height = SPRED3_DEF_ROW_HEIGHT
                 For l = 0 To .ColumnCount - 1
                     .Cells(k, l).Text = String.Empty
                     .Cells(k, l).BackColor = Color.White

@@ -437,24 +437,24 @@ Partial Public Class frmCarePlanCreate
                                     ' so list row i is row / 5 truncated. For example, sheet rows
                                     ' 0 to 4 go to list row 0, and row 7 (7 / 5 = 1.4) goes to
                                     ' list row 1. Columns 7 to 11 below use the sheet row itself.
-                                    i = CType(Math.Truncate(row / 5), Integer)
+                                    i = CType(Math.Truncate(row / SPRED_CELL_DEFAULT_SPAN), Integer)
                                     ' 項目を印字
                                     Select Case col
-                                        Case 0
+                                        Case SPRED_INDEX_C_RECFG
                                             '' 回数は飛ばします。
-                                        Case 1
+                                        Case SPRED_INDEX_C_NEEDS
                                             lst_need.ListText(0, i, .Cells(row, col).Text)
-                                        Case 2
+                                        Case SPRED_INDEX_C_STROG
                                             lst_long_memo.ListText(0, i, .Cells(row, col).Text)
-                                        Case 3
+                                        Case SPRED_INDEX_C_STRBT
                                             lst_long_period.ListText(0, i, .Cells(row, col).Text)
-                                        Case 4
+                                        Case SPRED_INDEX_C_SHORT
                                             lst_short_memo.ListText(0, i, .Cells(row, col).Text)
-                                        Case 5
+                                        Case SPRED_INDEX_C_SHOBT
                                             lst_short_period.ListText(0, i, .Cells(row, col).Text)
-                                        Case 6
+                                        Case SPRED_INDEX_C_SERVI
                                             lst_service_memo.ListText(0, i, .Cells(row, col).Text)
-                                        Case 7
+                                        Case SPRED_INDEX_C_KYUHU
                                             ' The payment column prints "○" only when the cell
                                             ' value is True. Otherwise it prints an empty string.
                                             If .Cells(row, col).Value = True Then
@@ -462,13 +462,13 @@ Partial Public Class frmCarePlanCreate
                                             Else
                                                 lst_payment_flag.ListText(0, row, String.Empty)
                                             End If
-                                        Case 8
+                                        Case SPRED_INDEX_C_SKIND
                                             lst_service_name.ListText(0, row, .Cells(row, col).Text)
-                                        Case 9
+                                        Case SPRED_INDEX_C_SJIGY
                                             lst_jigyosho.ListText(0, row, .Cells(row, col).Text)
-                                        Case 10
+                                        Case SPRED_INDEX_C_USENM
                                             lst_assist_name.ListText(0, row, .Cells(row, col).Text)
-                                        Case 11
+                                        Case SPRED_INDEX_C_SERBT
                                             lst_service_period.ListText(0, row, .Cells(row, col).Text)
                                     End Select
                                 End If

@@ -115,7 +115,7 @@ Partial Public Class frmCarePlanCreate
                     strArray(9) = dtpMakeDate1.Value.ToString("yyyy/MM/dd")         '作成日付
                     strArray(10) = pnlContinue.Tag  '変更欄
                     strArray(11) = pnlApply.Tag  '初回紹介欄
-                    strArray(SPRED3_DEF_ROW_HEIGHT) = dtpChangeDate.Value.ToString("yyyy/MM/dd")
+                    strArray(12) = dtpChangeDate.Value.ToString("yyyy/MM/dd")
                     strArray(13) = dtpFirstDate.Value.ToString("yyyy/MM/dd")    '同意日付
 
 
@@ -414,30 +414,30 @@ Partial Public Class frmCarePlanCreate
                 For j As Integer = 0 To spdPlan2.ActiveSheet.ColumnCount - 1
                     ' Columns 0 and 7 never count as input. Other columns without a case below
                     ' still set bolChanged before Continue For moves on to the next column.
-                    If j <> 0 And j <> 7 Then
+                    If j <> SPRED_INDEX_C_RECFG And j <> SPRED_INDEX_C_KYUHU Then
                         If spdPlan2_Sheet1.Cells(i, j).Text.Replace(vbCrLf, "") <> String.Empty Then
                             bolChanged = True
                             strTempValue = spdPlan2_Sheet1.Cells(i, j).Text
                             strLabel = String.Empty
                             intInputMaxLen = 0
                             Select Case j
-                                Case 1
+                                Case SPRED_INDEX_C_NEEDS
                                     strLabel = "ニーズ"
                                     ' This limit is in bytes: 200 bytes is shown as 100
                                     ' characters.
-                                    intInputMaxLen = 200
-                                Case 2
+                                    intInputMaxLen = SPRED_MAX_LENGTH_C_NEEDS
+                                Case SPRED_INDEX_C_STROG
                                     strLabel = "長期目標"
-                                    intInputMaxLen = 100
-                                Case 4
+                                    intInputMaxLen = SPRED_MAX_LENGTH_C_STROG
+                                Case SPRED_INDEX_C_SHORT
                                     strLabel = "短期目標"
-                                    intInputMaxLen = 100
-                                Case 6
+                                    intInputMaxLen = SPRED_MAX_LENGTH_C_SHORT
+                                Case SPRED_INDEX_C_SERVI
                                     strLabel = "サービス内容"
-                                    intInputMaxLen = 400
-                                Case 10
+                                    intInputMaxLen = SPRED_MAX_LENGTH_C_SERVI
+                                Case SPRED_INDEX_C_USENM
                                     strLabel = "頻度"
-                                    intInputMaxLen = 20
+                                    intInputMaxLen = SPRED_MAX_LENGTH_C_USENM
                                 Case Else
                                     Continue For
                             End Select
@@ -460,11 +460,11 @@ Partial Public Class frmCarePlanCreate
                     End If
                 Next
                 ' In each row, a non-empty column 1 requires a non-empty column 6.
-                If spdPlan2_Sheet1.Cells(i, 1).Text.Replace(vbCrLf, "") <> String.Empty And _
-                    spdPlan2_Sheet1.Cells(i, 6).Text.Replace(vbCrLf, "") = String.Empty Then
+                If spdPlan2_Sheet1.Cells(i, SPRED_INDEX_C_NEEDS).Text.Replace(vbCrLf, "") <> String.Empty And _
+                    spdPlan2_Sheet1.Cells(i, SPRED_INDEX_C_SERVI).Text.Replace(vbCrLf, "") = String.Empty Then
                     MessageBox.Show("サービス内容を入力してください。", "入力エラー", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     spdPlan2_Sheet1.ActiveRowIndex = i
-                    spdPlan2_Sheet1.ActiveColumnIndex = 6
+                    spdPlan2_Sheet1.ActiveColumnIndex = SPRED_INDEX_C_SERVI
                     spdPlan2.Select()
                     Return False
                 End If

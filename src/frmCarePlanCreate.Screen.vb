@@ -4,7 +4,7 @@ Partial Public Class frmCarePlanCreate
     ''変数
 
     ''定数
-    Private Const SPRED3_DEF_ROW_HEIGHT As Integer = 12        '共通項目部(Spread3)の規定行数
+    Private Const SPRED3_DEF_ROW_HEIGHT As Integer = 12        '共通項目部(Spread3)の規定行の高さ
 
 #Region "初期表示関連"
     ''' <summary>
@@ -357,7 +357,7 @@ Partial Public Class frmCarePlanCreate
             ' This sets two contact rows and four columns. The widths below add up to 180 + 180 +
             ' 380 + 175 = 915.
             .RowCount = 2
-            .ColumnCount = 4
+            .ColumnCount = SPRED_EMERGENCY_MAX_COL
             '=====================================================================================================
             '列項目定義
             '=====================================================================================================
@@ -375,15 +375,15 @@ Partial Public Class frmCarePlanCreate
                     objCell.CanFocus = True
                     objCell.TabStop = True
                     ' 電話番号のImeModeは入力モードOFF
-                    If w = 3 Then
+                    If w = SPRED_INDEX_EMERGENCY_TEL Then
                         objCell.ImeMode = Windows.Forms.ImeMode.Disable
                     Else
                         objCell.ImeMode = Windows.Forms.ImeMode.On
                     End If
                     Select Case w
-                        Case 0, 1
+                        Case SPRED_INDEX_EMERGENCY_NAM, SPRED_INDEX_EMERGENCY_COT
                             objStyle.MaxLength = 20
-                        Case 3
+                        Case SPRED_INDEX_EMERGENCY_TEL
                             objStyle.MaxLength = 13
                         Case Else
                             objStyle.MaxLength = 80
@@ -393,19 +393,19 @@ Partial Public Class frmCarePlanCreate
                     objCell.Text = String.Empty
                 Next i
                 Select Case w
-                    Case 0, 1
+                    Case SPRED_INDEX_EMERGENCY_NAM, SPRED_INDEX_EMERGENCY_COT
                         .Columns(w).Width = 180
-                    Case 2
+                    Case SPRED_INDEX_EMERGENCY_ADD
                         .Columns(w).Width = 380
                     Case Else
                         .Columns(w).Width = 175
                 End Select
             Next w
             ' 緊急連絡先先行表示
-            .ColumnHeader.Cells(0, 0).Value = "氏　名"
-            .ColumnHeader.Cells(0, 1).Value = "続　柄"
-            .ColumnHeader.Cells(0, 2).Value = "住　所"
-            .ColumnHeader.Cells(0, 3).Value = "連絡先"
+            .ColumnHeader.Cells(0, SPRED_INDEX_EMERGENCY_NAM).Value = "氏　名"
+            .ColumnHeader.Cells(0, SPRED_INDEX_EMERGENCY_COT).Value = "続　柄"
+            .ColumnHeader.Cells(0, SPRED_INDEX_EMERGENCY_ADD).Value = "住　所"
+            .ColumnHeader.Cells(0, SPRED_INDEX_EMERGENCY_TEL).Value = "連絡先"
 
         End With
 
@@ -477,14 +477,14 @@ Partial Public Class frmCarePlanCreate
             ' Five needs of five service rows each gives 25 rows. Columns 0 to 6 are merged per
             ' need below, while columns 7 to 11 keep one row per service.
             .RowCount = 5 * 5
-            .ColumnCount = 12
+            .ColumnCount = SPRED_PLAN_MAX_COL
             .ColumnHeader.RowCount = 2
 
             For ii As Integer = 0 To .RowCount - 1
-                .Rows(ii).Height = 26
+                .Rows(ii).Height = SPRED2_DEF_ROW_HEIGHT
                 For jj As Integer = 0 To .ColumnCount - 1
 
-                    If jj = 0 Then
+                    If jj = SPRED_INDEX_C_RECFG Then
                         ' Column 0 is the hidden record checkbox. Its width and cell setup are
                         ' still applied so that it can be shown again.
                         .Columns(jj).Visible = False
@@ -495,7 +495,7 @@ Partial Public Class frmCarePlanCreate
                     Select Case jj
                         ' The period columns are locked, greyed and have the IME disabled, unlike
                         ' the free-text target columns beside them.
-                        Case 3, 5, 11   '長期目標(期間)または、短期目標(期間)
+                        Case SPRED_INDEX_C_STRBT, SPRED_INDEX_C_SHOBT, SPRED_INDEX_C_SERBT   '長期目標(期間)または、短期目標(期間)
                             Dim typeMultiText As New FarPoint.Win.Spread.CellType.TextCellType()
                             typeMultiText.Multiline = True
                             typeMultiText.WordWrap = True
@@ -505,16 +505,16 @@ Partial Public Class frmCarePlanCreate
                             .Cells(ii, jj).BackColor = SystemColors.Control
                             .Cells(ii, jj).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Left
                             .Cells(ii, jj).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Top
-                        Case 0, 7  '給付または、提供終了
+                        Case SPRED_INDEX_C_RECFG, SPRED_INDEX_C_KYUHU  '給付または、提供終了
                             Dim typeCheck As New FarPoint.Win.Spread.CellType.CheckBoxCellType()
                             .Cells(ii, jj).ImeMode = Windows.Forms.ImeMode.Disable
                             .Cells(ii, jj).CellType = typeCheck
                             .Cells(ii, jj).BackColor = SystemColors.Control
                             .Cells(ii, jj).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
                             .Cells(ii, jj).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
-                        Case 8, 9  'サービス種別または、提供事業所(ID)
+                        Case SPRED_INDEX_C_SKIND, SPRED_INDEX_C_SJIGY  'サービス種別または、提供事業所(ID)
                             Dim typeCombo As New FarPoint.Win.Spread.CellType.ComboBoxCellType
-                            If jj = 8 Then
+                            If jj = SPRED_INDEX_C_SKIND Then
                                 ' Items holds the display names from the second CSV column and
                                 ' ItemData holds the codes from the first, matched by index.
                                 ' Because EditorValue is ItemData, the cell's value is the code,
@@ -533,7 +533,7 @@ Partial Public Class frmCarePlanCreate
                             .Cells(ii, jj).BackColor = SystemColors.Control
                             .Cells(ii, jj).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Left
                             .Cells(ii, jj).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Top
-                        Case 10    '頻度
+                        Case SPRED_INDEX_C_USENM    '頻度
                             Dim typeCombo As New FarPoint.Win.Spread.CellType.ComboBoxCellType
                             ' Frequency is the only editable combo and has no ItemData, so the
                             ' cell holds the text itself, either chosen from the list or typed
@@ -560,57 +560,57 @@ Partial Public Class frmCarePlanCreate
 
             For jj As Integer = 0 To .ColumnCount - 1
                 Select Case jj
-                    Case 1
+                    Case SPRED_INDEX_C_NEEDS
                         ' Every width is a multiple of 8.4; for example 134.4 is 16 units. The
                         ' visible columns 1 to 11 add up to 139 units, or 1167.6.
                         .Columns(jj).Width = 134.4
-                    Case 2, 4
+                    Case SPRED_INDEX_C_STROG, SPRED_INDEX_C_SHORT
                         .Columns(jj).Width = 100.8
-                    Case 8
+                    Case SPRED_INDEX_C_SKIND
                         .Columns(jj).Width = 117.6
-                    Case 3, 5, 10, 11
+                    Case SPRED_INDEX_C_STRBT, SPRED_INDEX_C_SHOBT, SPRED_INDEX_C_USENM, SPRED_INDEX_C_SERBT
                         .Columns(jj).Width = 75.6
-                    Case 6
+                    Case SPRED_INDEX_C_SERVI
                         .Columns(jj).Width = 201.6
-                    Case 9
+                    Case SPRED_INDEX_C_SJIGY
                         .Columns(jj).Width = 176.4
-                    Case 0, 7
+                    Case SPRED_INDEX_C_RECFG, SPRED_INDEX_C_KYUHU
                         .Columns(jj).Width = 33.6
                     Case Else
                 End Select
             Next
 
-            .ColumnHeader.Cells(0, 0).Value = "記録"
-            .ColumnHeader.Cells(0, 0).RowSpan = 2
-            .ColumnHeader.Cells(0, 1).Value = "生活全般の解決す" & vbCrLf & "べき課題(ニーズ)"
-            .ColumnHeader.Cells(0, 1).RowSpan = 2
-            .ColumnHeader.Cells(0, 2).Value = "目標"
+            .ColumnHeader.Cells(0, SPRED_INDEX_C_RECFG).Value = "記録"
+            .ColumnHeader.Cells(0, SPRED_INDEX_C_RECFG).RowSpan = 2
+            .ColumnHeader.Cells(0, SPRED_INDEX_C_NEEDS).Value = "生活全般の解決す" & vbCrLf & "べき課題(ニーズ)"
+            .ColumnHeader.Cells(0, SPRED_INDEX_C_NEEDS).RowSpan = 2
+            .ColumnHeader.Cells(0, SPRED_INDEX_C_STROG).Value = "目標"
             ' The "目標" header covers columns 2 to 5 and "援助内容" covers columns 6 to 11; the second
             ' header row labels each column underneath.
-            .ColumnHeader.Cells(0, 2).ColumnSpan = 4
-            .ColumnHeader.Cells(1, 2).Value = "長期目標"
-            .ColumnHeader.Cells(1, 3).Value = "(期間)"
-            .ColumnHeader.Cells(1, 4).Value = "短期目標"
-            .ColumnHeader.Cells(1, 5).Value = "(期間)"
-            .ColumnHeader.Cells(0, 6).Value = "援助内容"
-            .ColumnHeader.Cells(0, 6).ColumnSpan = 6
-            .ColumnHeader.Cells(1, 6).Value = "サービス内容"
-            .ColumnHeader.Cells(1, 7).Value = "給付"
-            .ColumnHeader.Cells(1, 8).Value = "サービス種別"
-            .ColumnHeader.Cells(1, 9).Value = "サービス提供事業者"
-            .ColumnHeader.Cells(1, 10).Value = "頻度"
-            .ColumnHeader.Cells(1, 11).Value = "期間"
+            .ColumnHeader.Cells(0, SPRED_INDEX_C_STROG).ColumnSpan = 4
+            .ColumnHeader.Cells(1, SPRED_INDEX_C_STROG).Value = "長期目標"
+            .ColumnHeader.Cells(1, SPRED_INDEX_C_STRBT).Value = "(期間)"
+            .ColumnHeader.Cells(1, SPRED_INDEX_C_SHORT).Value = "短期目標"
+            .ColumnHeader.Cells(1, SPRED_INDEX_C_SHOBT).Value = "(期間)"
+            .ColumnHeader.Cells(0, SPRED_INDEX_C_SERVI).Value = "援助内容"
+            .ColumnHeader.Cells(0, SPRED_INDEX_C_SERVI).ColumnSpan = 6
+            .ColumnHeader.Cells(1, SPRED_INDEX_C_SERVI).Value = "サービス内容"
+            .ColumnHeader.Cells(1, SPRED_INDEX_C_KYUHU).Value = "給付"
+            .ColumnHeader.Cells(1, SPRED_INDEX_C_SKIND).Value = "サービス種別"
+            .ColumnHeader.Cells(1, SPRED_INDEX_C_SJIGY).Value = "サービス提供事業者"
+            .ColumnHeader.Cells(1, SPRED_INDEX_C_USENM).Value = "頻度"
+            .ColumnHeader.Cells(1, SPRED_INDEX_C_SERBT).Value = "期間"
 
             ''行のセルを結合
-            For ii As Integer = 0 To .RowCount - 1 Step 5
+            For ii As Integer = 0 To .RowCount - 1 Step SPRED_CELL_DEFAULT_SPAN
                 ''列項目定義
-                .Cells(ii, 0).RowSpan = 5
-                .Cells(ii, 1).RowSpan = 5
-                .Cells(ii, 2).RowSpan = 5
-                .Cells(ii, 3).RowSpan = 5
-                .Cells(ii, 4).RowSpan = 5
-                .Cells(ii, 5).RowSpan = 5
-                .Cells(ii, 6).RowSpan = 5
+                .Cells(ii, SPRED_INDEX_C_RECFG).RowSpan = SPRED_CELL_DEFAULT_SPAN
+                .Cells(ii, SPRED_INDEX_C_NEEDS).RowSpan = SPRED_CELL_DEFAULT_SPAN
+                .Cells(ii, SPRED_INDEX_C_STROG).RowSpan = SPRED_CELL_DEFAULT_SPAN
+                .Cells(ii, SPRED_INDEX_C_STRBT).RowSpan = SPRED_CELL_DEFAULT_SPAN
+                .Cells(ii, SPRED_INDEX_C_SHORT).RowSpan = SPRED_CELL_DEFAULT_SPAN
+                .Cells(ii, SPRED_INDEX_C_SHOBT).RowSpan = SPRED_CELL_DEFAULT_SPAN
+                .Cells(ii, SPRED_INDEX_C_SERVI).RowSpan = SPRED_CELL_DEFAULT_SPAN
             Next
 
         End With

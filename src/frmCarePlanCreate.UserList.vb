@@ -42,28 +42,28 @@ Partial Public Class frmCarePlanCreate
         With userInfo
             ' The list row must carry subitems 0 to 21; a shorter row throws before any field is
             ' filled.
-            .setUserMaster(lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(0).Text, _
-                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(1).Text, _
-                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(2).Text, _
-                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(3).Text, _
-                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(4).Text, _
-                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(5).Text, _
-                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(6).Text, _
-                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(7).Text, _
-                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(8).Text, _
-                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(9).Text, _
-                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(10).Text, _
-                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(11).Text, _
-                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(SPRED3_DEF_ROW_HEIGHT).Text, _
-                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(13).Text, _
-                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(14).Text, _
-                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(15).Text, _
-                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(16).Text, _
-                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(17).Text, _
-                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(18).Text, _
-                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(19).Text, _
-                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(20).Text, _
-                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(21).Text)
+            .setUserMaster(lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(LIST_VIEW_COM_ID).Text, _
+                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(LIST_VIEW_COM_HI_NO).Text, _
+                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(LIST_VIEW_COM_HO_NO).Text, _
+                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(LIST_VIEW_COM_USER).Text, _
+                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(LIST_VIEW_COM_KANA).Text, _
+                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(LIST_VIEW_COM_SEX).Text, _
+                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(LIST_VIEW_COM_BDATE).Text, _
+                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(LIST_VIEW_COM_ADDRESS).Text, _
+                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(LIST_VIEW_COM_CARE).Text, _
+                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(LIST_VIEW_COM_NDATE).Text, _
+                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(LIST_VIEW_COM_TDATE).Text, _
+                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(LIST_VIEW_COM_SDATE).Text, _
+                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(LIST_VIEW_COM_EDATE).Text, _
+                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(LIST_VIEW_COM_REMARKS).Text, _
+                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(LIST_VIEW_COM_NAME1).Text, _
+                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(LIST_VIEW_COM_REL1).Text, _
+                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(LIST_VIEW_COM_ADD1).Text, _
+                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(LIST_VIEW_COM_TEL1).Text, _
+                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(LIST_VIEW_COM_NAME2).Text, _
+                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(LIST_VIEW_COM_REL2).Text, _
+                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(LIST_VIEW_COM_ADD2).Text, _
+                            lvSearchItem.Items.Item(lvSearchItem.Tag).SubItems(LIST_VIEW_COM_TEL2).Text)
         End With
         If btnPlan1.Checked = True Then
             txtRiyosyaName1.Text = userInfo.USER 'user
@@ -93,14 +93,14 @@ Partial Public Class frmCarePlanCreate
             End If
 
             txtAddress.Text = userInfo.ADDRESS 'address
-            spdEmergency_Sheet1.Cells(0, 0).Value = userInfo.NAME1
-            spdEmergency_Sheet1.Cells(0, 1).Value = userInfo.REL1
-            spdEmergency_Sheet1.Cells(0, 2).Value = userInfo.ADD1
-            spdEmergency_Sheet1.Cells(0, 3).Value = userInfo.TEL1
-            spdEmergency_Sheet1.Cells(1, 0).Value = userInfo.NAME2
-            spdEmergency_Sheet1.Cells(1, 1).Value = userInfo.REL2
-            spdEmergency_Sheet1.Cells(1, 2).Value = userInfo.ADD2
-            spdEmergency_Sheet1.Cells(1, 3).Value = userInfo.TEL2
+            spdEmergency_Sheet1.Cells(0, SPRED_INDEX_EMERGENCY_NAM).Value = userInfo.NAME1
+            spdEmergency_Sheet1.Cells(0, SPRED_INDEX_EMERGENCY_COT).Value = userInfo.REL1
+            spdEmergency_Sheet1.Cells(0, SPRED_INDEX_EMERGENCY_ADD).Value = userInfo.ADD1
+            spdEmergency_Sheet1.Cells(0, SPRED_INDEX_EMERGENCY_TEL).Value = userInfo.TEL1
+            spdEmergency_Sheet1.Cells(1, SPRED_INDEX_EMERGENCY_NAM).Value = userInfo.NAME2
+            spdEmergency_Sheet1.Cells(1, SPRED_INDEX_EMERGENCY_COT).Value = userInfo.REL2
+            spdEmergency_Sheet1.Cells(1, SPRED_INDEX_EMERGENCY_ADD).Value = userInfo.ADD2
+            spdEmergency_Sheet1.Cells(1, SPRED_INDEX_EMERGENCY_TEL).Value = userInfo.TEL2
 
             subReadCsvData("Plan1Data.csv")
 
@@ -138,7 +138,7 @@ Partial Public Class frmCarePlanCreate
                     pnlContinue.Tag = listHidden.Items.Item(i).SubItems(10).Text
                     pnlApply.Tag = listHidden.Items.Item(i).SubItems(11).Text
 
-                    dtpChangeDate.Value = listHidden.Items.Item(i).SubItems(SPRED3_DEF_ROW_HEIGHT).Text
+                    dtpChangeDate.Value = listHidden.Items.Item(i).SubItems(12).Text
                     dtpFirstDate.Value = listHidden.Items.Item(i).SubItems(13).Text
 
                     Exit For

@@ -151,9 +151,9 @@ Partial Public Class frmCarePlanCreate
     Const SPRED_INDEX_W_MON As Short = 0
     Const SPRED_INDEX_W_TUE As Short = 1
     Const SPRED_INDEX_W_WED As Short = 2
-    Const SPRED_INDEX_W_TUR As Short = 3
+    Const SPRED_INDEX_W_THU As Short = 3
     Const SPRED_INDEX_W_FRI As Short = 4
-    Const SPRED_INDEX_W_SUR As Short = 5
+    Const SPRED_INDEX_W_SAT As Short = 5
     Const SPRED_INDEX_W_SUN As Short = 6
     Const SPRED_INDEX_W_REM As Short = 7
 
