@@ -26,15 +26,15 @@ Partial Class frmCareManager
         Me.btnExit = New System.Windows.Forms.Button
         Me.btnSaveAs = New System.Windows.Forms.Button
         Me.GroupBox2 = New System.Windows.Forms.GroupBox
-        Me.TextBox2 = New System.Windows.Forms.TextBox
+        Me.txtRecNo = New System.Windows.Forms.TextBox
         Me.Label3 = New System.Windows.Forms.Label
         Me.cmbOfficeNum = New System.Windows.Forms.ComboBox
         Me.Label2 = New System.Windows.Forms.Label
         Me.Label1 = New System.Windows.Forms.Label
-        Me.TextBox1 = New System.Windows.Forms.TextBox
+        Me.txtPassword = New System.Windows.Forms.TextBox
         Me.Label8 = New System.Windows.Forms.Label
-        Me.TextBox3 = New System.Windows.Forms.TextBox
-        Me.TextBox0 = New System.Windows.Forms.TextBox
+        Me.txtName = New System.Windows.Forms.TextBox
+        Me.txtID = New System.Windows.Forms.TextBox
         Me.Label11 = New System.Windows.Forms.Label
         Me.Label12 = New System.Windows.Forms.Label
         Me.Label13 = New System.Windows.Forms.Label
@@ -77,15 +77,15 @@ Partial Class frmCareManager
         '
         'GroupBox2
         '
-        Me.GroupBox2.Controls.Add(Me.TextBox2)
+        Me.GroupBox2.Controls.Add(Me.txtRecNo)
         Me.GroupBox2.Controls.Add(Me.Label3)
         Me.GroupBox2.Controls.Add(Me.cmbOfficeNum)
         Me.GroupBox2.Controls.Add(Me.Label2)
         Me.GroupBox2.Controls.Add(Me.Label1)
-        Me.GroupBox2.Controls.Add(Me.TextBox1)
+        Me.GroupBox2.Controls.Add(Me.txtPassword)
         Me.GroupBox2.Controls.Add(Me.Label8)
-        Me.GroupBox2.Controls.Add(Me.TextBox3)
-        Me.GroupBox2.Controls.Add(Me.TextBox0)
+        Me.GroupBox2.Controls.Add(Me.txtName)
+        Me.GroupBox2.Controls.Add(Me.txtID)
         Me.GroupBox2.Controls.Add(Me.Label11)
         Me.GroupBox2.Controls.Add(Me.Label12)
         Me.GroupBox2.Controls.Add(Me.Label13)
@@ -96,16 +96,16 @@ Partial Class frmCareManager
         Me.GroupBox2.TabStop = False
         Me.GroupBox2.Text = "ケアマネ情報"
         '
-        'TextBox2
+        'txtRecNo
         '
-        Me.TextBox2.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.TextBox2.ImeMode = System.Windows.Forms.ImeMode.Close
-        Me.TextBox2.Location = New System.Drawing.Point(151, 93)
-        Me.TextBox2.MaxLength = 8
-        Me.TextBox2.Name = "TextBox2"
-        Me.TextBox2.Size = New System.Drawing.Size(111, 22)
-        Me.TextBox2.TabIndex = 2
-        Me.TextBox2.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.txtRecNo.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.txtRecNo.ImeMode = System.Windows.Forms.ImeMode.Close
+        Me.txtRecNo.Location = New System.Drawing.Point(151, 93)
+        Me.txtRecNo.MaxLength = 8
+        Me.txtRecNo.Name = "txtRecNo"
+        Me.txtRecNo.Size = New System.Drawing.Size(111, 22)
+        Me.txtRecNo.TabIndex = 2
+        Me.txtRecNo.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
         'Label3
         '
@@ -149,16 +149,16 @@ Partial Class frmCareManager
         Me.Label1.TabIndex = 141
         Me.Label1.Text = "※自動付番されます。"
         '
-        'TextBox1
+        'txtPassword
         '
-        Me.TextBox1.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.TextBox1.ImeMode = System.Windows.Forms.ImeMode.Close
-        Me.TextBox1.Location = New System.Drawing.Point(151, 58)
-        Me.TextBox1.MaxLength = 5
-        Me.TextBox1.Name = "TextBox1"
-        Me.TextBox1.Size = New System.Drawing.Size(70, 22)
-        Me.TextBox1.TabIndex = 1
-        Me.TextBox1.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.txtPassword.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.txtPassword.ImeMode = System.Windows.Forms.ImeMode.Close
+        Me.txtPassword.Location = New System.Drawing.Point(151, 58)
+        Me.txtPassword.MaxLength = 5
+        Me.txtPassword.Name = "txtPassword"
+        Me.txtPassword.Size = New System.Drawing.Size(70, 22)
+        Me.txtPassword.TabIndex = 1
+        Me.txtPassword.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
         'Label8
         '
@@ -173,29 +173,29 @@ Partial Class frmCareManager
         Me.Label8.Text = "パスワード"
         Me.Label8.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
-        'TextBox3
+        'txtName
         '
-        Me.TextBox3.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.TextBox3.ImeMode = System.Windows.Forms.ImeMode.[On]
-        Me.TextBox3.Location = New System.Drawing.Point(150, 127)
-        Me.TextBox3.MaxLength = 20
-        Me.TextBox3.Name = "TextBox3"
-        Me.TextBox3.Size = New System.Drawing.Size(150, 22)
-        Me.TextBox3.TabIndex = 3
+        Me.txtName.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.txtName.ImeMode = System.Windows.Forms.ImeMode.[On]
+        Me.txtName.Location = New System.Drawing.Point(150, 127)
+        Me.txtName.MaxLength = 20
+        Me.txtName.Name = "txtName"
+        Me.txtName.Size = New System.Drawing.Size(150, 22)
+        Me.txtName.TabIndex = 3
         '
-        'TextBox0
+        'txtID
         '
-        Me.TextBox0.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.TextBox0.ImeMode = System.Windows.Forms.ImeMode.[On]
-        Me.TextBox0.Location = New System.Drawing.Point(150, 22)
-        Me.TextBox0.MaxLength = 5
-        Me.TextBox0.Name = "TextBox0"
-        Me.TextBox0.ReadOnly = True
-        Me.TextBox0.Size = New System.Drawing.Size(71, 22)
-        Me.TextBox0.TabIndex = 0
-        Me.TextBox0.TabStop = False
-        Me.TextBox0.Text = "00000"
-        Me.TextBox0.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.txtID.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.txtID.ImeMode = System.Windows.Forms.ImeMode.[On]
+        Me.txtID.Location = New System.Drawing.Point(150, 22)
+        Me.txtID.MaxLength = 5
+        Me.txtID.Name = "txtID"
+        Me.txtID.ReadOnly = True
+        Me.txtID.Size = New System.Drawing.Size(71, 22)
+        Me.txtID.TabIndex = 0
+        Me.txtID.TabStop = False
+        Me.txtID.Text = "00000"
+        Me.txtID.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
         'Label11
         '
@@ -338,21 +338,21 @@ Partial Class frmCareManager
     Friend WithEvents btnExit As System.Windows.Forms.Button
     Friend WithEvents btnSaveAs As System.Windows.Forms.Button
     Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
-    Friend WithEvents TextBox3 As System.Windows.Forms.TextBox
+    Friend WithEvents txtName As System.Windows.Forms.TextBox
     Friend WithEvents Label12 As System.Windows.Forms.Label
     Friend WithEvents Label13 As System.Windows.Forms.Label
     Friend WithEvents grpMasterList As System.Windows.Forms.GroupBox
     Friend WithEvents lvSearchItem As System.Windows.Forms.ListView
-    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtPassword As System.Windows.Forms.TextBox
     Friend WithEvents Label8 As System.Windows.Forms.Label
     Friend WithEvents btnAddNew As System.Windows.Forms.Button
     Friend WithEvents btnChange As System.Windows.Forms.Button
     Friend WithEvents btnDelete As System.Windows.Forms.Button
-    Friend WithEvents TextBox0 As System.Windows.Forms.TextBox
+    Friend WithEvents txtID As System.Windows.Forms.TextBox
     Friend WithEvents Label11 As System.Windows.Forms.Label
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label
-    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents txtRecNo As System.Windows.Forms.TextBox
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents cmbOfficeNum As System.Windows.Forms.ComboBox
 End Class

@@ -19,7 +19,7 @@ Public Class frmCareManager
 
 
     Private Sub Set_ComRisetColor(ByVal sender As Object, ByVal e As System.EventArgs) Handles _
-        TextBox3.Leave, cmbOfficeNum.Leave, TextBox1.Leave
+        txtName.Leave, cmbOfficeNum.Leave, txtPassword.Leave
 
         ' Read-only boxes have TabStop False, so they keep their normal colour.
         If sender.TabStop = False Then Exit Sub
@@ -29,7 +29,7 @@ Public Class frmCareManager
     End Sub
 
     Private Sub Set_ComSelectColor(ByVal sender As Object, ByVal e As System.EventArgs) Handles _
-        TextBox3.Enter, cmbOfficeNum.Enter, TextBox1.Enter
+        txtName.Enter, cmbOfficeNum.Enter, txtPassword.Enter
 
         If sender.TabStop = False Then Exit Sub
 
@@ -48,7 +48,7 @@ Public Class frmCareManager
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub frmCarePlanMaster_FormClosing(ByVal sender As Object, _
+    Private Sub frmCareManager_FormClosing(ByVal sender As Object, _
                                        ByVal e As System.Windows.Forms.FormClosingEventArgs) _
                                        Handles Me.FormClosing
 
@@ -74,7 +74,7 @@ Public Class frmCareManager
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub frmCarePlanMaster_Load(ByVal sender As System.Object, _
+    Private Sub frmCareManager_Load(ByVal sender As System.Object, _
                                        ByVal e As System.EventArgs) Handles _
                                        MyBase.Load
 
@@ -83,10 +83,10 @@ Public Class frmCareManager
         Me.Tag = 0
 
         ' Order matches list columns 0 to 3; column 4 goes to cmbOfficeNum.
-        txtArrayControl = {TextBox0, _
-                           TextBox1, _
-                           TextBox2, _
-                           TextBox3}
+        txtArrayControl = {txtID, _
+                           txtPassword, _
+                           txtRecNo, _
+                           txtName}
 
         For intLoopCnt As Integer = 0 To txtArrayControl.Length - 1
             txtArrayControl(intLoopCnt).Clear()
@@ -136,17 +136,17 @@ Public Class frmCareManager
             hReader.TrimWhiteSpace = True
 
             Dim buf As Collections.ArrayList = New Collections.ArrayList
-            Dim Arrary() As String
+            Dim arrData() As String
 
             Do Until hReader.EndOfData
 
                 'csvファイルからデータを読込む
 
-                Arrary = hReader.ReadFields()
+                arrData = hReader.ReadFields()
 
                 ' Each row of the office file needs at least two fields: the key first, then the
                 ' display name.
-                buf.Add(New DictionaryEntry(Arrary(0), Arrary(1)))
+                buf.Add(New DictionaryEntry(arrData(0), arrData(1)))
 
             Loop
 
@@ -171,7 +171,7 @@ Public Class frmCareManager
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub frmCarePlanMaster_KeyDown(ByVal sender As System.Object, _
+    Private Sub frmCareManager_KeyDown(ByVal sender As System.Object, _
                                     ByVal e As System.Windows.Forms.KeyEventArgs) _
                                     Handles Me.KeyDown
 
@@ -209,7 +209,7 @@ Public Class frmCareManager
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub frmCarePlanMaster_KeyPress(ByVal sender As System.Object, _
+    Private Sub frmCareManager_KeyPress(ByVal sender As System.Object, _
                                     ByVal e As System.Windows.Forms.KeyPressEventArgs) _
                                     Handles Me.KeyPress
 
@@ -238,7 +238,7 @@ Public Class frmCareManager
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub frmCarePlanMaster_FormClosed(ByVal sender As Object, _
+    Private Sub frmCareManager_FormClosed(ByVal sender As Object, _
                                              ByVal e As System.Windows.Forms.FormClosedEventArgs) _
                                         Handles Me.FormClosed
         ' The form must be opened with an Owner, which is shown again on close.
@@ -345,7 +345,7 @@ Public Class frmCareManager
         If btnSaveAs.Tag = intRecModeReadon Or btnSaveAs.Tag = intRecModeDelete Then
             Call lvSearchItem.Focus()
         Else
-            Call TextBox1.Focus()
+            Call txtPassword.Focus()
         End If
 
         bolModifyFlag = False
@@ -375,24 +375,24 @@ Public Class frmCareManager
 
         ' The password must be exactly MaxLength (5) characters and the registration number
         ' exactly 8; shorter input is refused.
-        If Me.TextBox1.Text.Length <> Me.TextBox1.MaxLength Then
+        If Me.txtPassword.Text.Length <> Me.txtPassword.MaxLength Then
             MessageBox.Show("パスワードを５桁で入力してください。", _
                 "ガイドメッセージ", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-            Me.TextBox1.Focus()
+            Me.txtPassword.Focus()
             Exit Sub
         End If
 
-        If Me.TextBox2.Text.Length <> Me.TextBox2.MaxLength Then
+        If Me.txtRecNo.Text.Length <> Me.txtRecNo.MaxLength Then
             MessageBox.Show("専門員登録番号を８桁で入力してください。", _
                 "ガイドメッセージ", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-            Me.TextBox2.Focus()
+            Me.txtRecNo.Focus()
             Exit Sub
         End If
 
-        If Me.TextBox3.Text.Length = 0 Then
+        If Me.txtName.Text.Length = 0 Then
             MessageBox.Show("ケアマネ氏名を入力してください。", _
                 "ガイドメッセージ", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-            Me.TextBox3.Focus()
+            Me.txtName.Focus()
             Exit Sub
         End If
 
@@ -488,7 +488,7 @@ Public Class frmCareManager
             hReader.HasFieldsEnclosedInQuotes = True
             hReader.TrimWhiteSpace = True
 
-            Dim Arrary() As String
+            Dim arrData() As String
             Dim ListView1 As ListViewItem
 
             Call lvSearchItem.Items.Clear()
@@ -516,9 +516,9 @@ Public Class frmCareManager
 
                 'csvファイルからデータを読込む
 
-                Arrary = hReader.ReadFields()
+                arrData = hReader.ReadFields()
 
-                ListView1 = New ListViewItem(Arrary)
+                ListView1 = New ListViewItem(arrData)
 
                 Call lvSearchItem.Items.Add(ListView1)
 
@@ -640,8 +640,8 @@ Public Class frmCareManager
     ''' <remarks></remarks>
     Private Sub ComTextChange_Validated(ByVal sender As Object, _
                                         ByVal e As System.EventArgs) Handles _
-                                        TextBox3.TextChanged, TextBox1.TextChanged, _
-                                        TextBox2.TextChanged, cmbOfficeNum.SelectedIndexChanged
+                                        txtName.TextChanged, txtPassword.TextChanged, _
+                                        txtRecNo.TextChanged, cmbOfficeNum.SelectedIndexChanged
 
         ' Every editable field is wired to this handler: password, registration number, name and
         ' office.
@@ -697,7 +697,7 @@ Public Class frmCareManager
         For Each hItem As ListViewItem In lvSearchItem.Items
             intMaxID = Math.Max(intMaxID, CInt(hItem.Text))
         Next
-        TextBox0.Text = (intMaxID + 1).ToString("#00000")
+        txtID.Text = (intMaxID + 1).ToString("#00000")
 
         For i As Integer = 0 To txtArrayControl.Length - 1
             If i > 0 Then
@@ -714,7 +714,7 @@ Public Class frmCareManager
         btnSaveAs.Tag = intRecModeAddnew
         btnSaveAs.Text = "登録実行"
 
-        TextBox1.Focus()
+        txtPassword.Focus()
 
         bolModifyFlag = False
 
@@ -776,7 +776,7 @@ Public Class frmCareManager
         ' Reloads the selected row with the editable state of update mode.
         lvSearchItem_Click(lvSearchItem, New System.EventArgs())
 
-        TextBox1.Focus()
+        txtPassword.Focus()
 
         bolModifyFlag = False
 

@@ -21,7 +21,7 @@ Partial Public Class frmCarePlanCreate
 
 
 
-        Dim headfont12 As New Font("ＭＳ ゴシック", 10)
+        Dim headFont As New Font("ＭＳ ゴシック", 10)
 
         With spdPlan3
             .RetainSelectionBlock = False
@@ -48,15 +48,15 @@ Partial Public Class frmCarePlanCreate
                 .Columns(c).Visible = True
             Next c
 
-            Dim TmpType As TextCellType
+            Dim typeText As TextCellType
             Dim myBorder As ComplexBorder
             For r = 0 To .RowCount - 1
                 .Rows(r).Height = SPRED3_DEF_ROW_HEIGHT
                 For c = 0 To .ColumnCount - 1
-                    TmpType = New TextCellType
-                    TmpType.Multiline = False
-                    TmpType.WordWrap = True
-                    .Cells(r, c).CellType = TmpType
+                    typeText = New TextCellType
+                    typeText.Multiline = False
+                    typeText.WordWrap = True
+                    .Cells(r, c).CellType = typeText
                     .Cells(r, c).HorizontalAlignment = CellHorizontalAlignment.Left
                     .Cells(r, c).VerticalAlignment = CellVerticalAlignment.Center
                     .Cells(r, c).ImeMode = ImeMode.[On]
@@ -80,7 +80,7 @@ Partial Public Class frmCarePlanCreate
             Next r
 
             For c = 0 To .ColumnCount - 1
-                .ColumnHeader.Columns(c).Font = headfont12
+                .ColumnHeader.Columns(c).Font = headFont
                 .ColumnHeader.Columns(c).HorizontalAlignment = CellHorizontalAlignment.Center
                 ' Column 7 holds the daily activities text and is wider than the seven day
                 ' columns.
@@ -99,7 +99,7 @@ Partial Public Class frmCarePlanCreate
             .ColumnHeader.Cells(0, SPRED_INDEX_W_SAT).Text = "土"
             .ColumnHeader.Cells(0, SPRED_INDEX_W_SUN).Text = "日"
             .ColumnHeader.Cells(0, SPRED_INDEX_W_REM).Text = "主な日常生活上の活動"
-            .RowHeader.Columns(0).Font = headfont12
+            .RowHeader.Columns(0).Font = headFont
             .RowHeader.Columns(0).Width = 50
             .RowHeader.Columns(0).HorizontalAlignment = CellHorizontalAlignment.Right
             r = 0

@@ -108,7 +108,7 @@ Public Class frmExport
 
 #Region "ウィンドウ"
 
-    Private Sub frmCarePlanMaster_FormClosed(sender As Object,e As FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frm_FormClosed(sender As Object,e As FormClosedEventArgs) Handles Me.FormClosed
         ' The form must be shown with an owner, which is redisplayed when this screen closes.
         Owner.Show()
     End Sub

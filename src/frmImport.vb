@@ -64,7 +64,7 @@ Public Class frmImport
     ''' <summary>
     ''' 親画面を表示する
     ''' </summary>
-    Private Sub frmCarePlanMaster_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) _
+    Private Sub frm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) _
         Handles MyBase.FormClosed
 
         ' The form must be shown with an Owner, because closing it shows the owner again.

@@ -5,9 +5,9 @@ Public Class CareManagerTests
     End Sub
 
     Private Shared Sub Fill(ByVal frm As frmCareManager, ByVal password As String, ByVal recNo As String, ByVal name As String)
-        frm.TextBox1.Text = password
-        frm.TextBox2.Text = recNo
-        frm.TextBox3.Text = name
+        frm.txtPassword.Text = password
+        frm.txtRecNo.Text = recNo
+        frm.txtName.Text = name
     End Sub
 
     <Fact>
@@ -15,7 +15,7 @@ Public Class CareManagerTests
         Run(Sub()
                 Dim frm As frmCareManager = ShowOwned(New frmCareManager)
                 frm.btnAddNew.PerformClick()
-                Assert.Equal("00001", frm.TextBox0.Text)
+                Assert.Equal("00001", frm.txtID.Text)
                 Fill(frm, "abcde", "87654321", "新規　次郎")
                 Assert.True(frm.cmbOfficeNum.Enabled)
                 frm.cmbOfficeNum.SelectedIndex = 1
@@ -25,7 +25,7 @@ Public Class CareManagerTests
                 frm.btnChange.PerformClick()
                 frm.lvSearchItem.Items(1).Selected = True
                 Raise(frm.lvSearchItem, "OnClick", EventArgs.Empty)
-                frm.TextBox3.Text = "変更　次郎"
+                frm.txtName.Text = "変更　次郎"
                 Messages(Sub() frm.btnSaveAs.PerformClick(), DialogResult.Yes)
                 Assert.Equal("変更　次郎", Csv("CareManager.csv")(1)(3))
                 Assert.Equal(2, Csv("CareManager.csv").Count)
@@ -51,7 +51,7 @@ Public Class CareManagerTests
                 Raise(frm.lvSearchItem, "OnClick", EventArgs.Empty)
                 Messages(Sub() frm.btnSaveAs.PerformClick(), DialogResult.Yes)
                 frm.btnAddNew.PerformClick()
-                Assert.Equal("00003", frm.TextBox0.Text)
+                Assert.Equal("00003", frm.txtID.Text)
             End Sub)
     End Sub
 
@@ -82,13 +82,13 @@ Public Class CareManagerTests
                 Dim frm As frmCareManager = ShowOwned(New frmCareManager)
                 frm.btnChange.PerformClick()
                 ' Each editable field counts: registration number, office, then name
-                frm.TextBox2.Text = "99999999"
+                frm.txtRecNo.Text = "99999999"
                 Assert.Equal({"処理中のデータが破棄されます。よろしいですか？"}, Messages(Sub() Raise(frm.lvSearchItem, "OnClick", EventArgs.Empty), DialogResult.Yes))
-                Assert.Equal("12345678", frm.TextBox2.Text)
+                Assert.Equal("12345678", frm.txtRecNo.Text)
                 frm.cmbOfficeNum.SelectedIndex = 1
                 Assert.Equal({"処理中のデータが破棄されます。よろしいですか？"}, Messages(Sub() frm.Close(), DialogResult.No))
                 Messages(Sub() Raise(frm.lvSearchItem, "OnClick", EventArgs.Empty), DialogResult.Yes)
-                frm.TextBox3.Text = "変更中"
+                frm.txtName.Text = "変更中"
                 Assert.Equal({"処理中のデータが破棄されます。よろしいですか？"}, Messages(Sub() frm.Close(), DialogResult.No))
                 Assert.True(frm.Visible)
                 Messages(Sub() frm.Close(), DialogResult.Yes)
