@@ -266,10 +266,8 @@ Public Class InputCheck
         '文字列を配列に格納
         Dim strValueArray() As Char = strTarget.ToCharArray()
 
-        '許容する文字列を文字の配列に格納
-        Dim c As String = New String("アイウエオカキクケコサシスセソタチツテトナニヌネノハヒフヘホマミムメモヤユヨラリルレロワヲンァィゥェォッャュョヴガギグゲゴザジズゼゾダヂヅデドバビブベボパピプペポー－・".ToCharArray)
-        '許容する文字列を文字の配列に格納
-        Dim strKanaCharArray() As Char = c.ToCharArray()
+        '許容する文字列
+        Dim c As String = "アイウエオカキクケコサシスセソタチツテトナニヌネノハヒフヘホマミムメモヤユヨラリルレロワヲンァィゥェォッャュョヴガギグゲゴザジズゼゾダヂヅデドバビブベボパピプペポー－・"
         Try
 
             For i = 0 To strValueArray.Length - 1

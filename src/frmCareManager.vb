@@ -363,8 +363,6 @@ Public Class frmCareManager
 
         Dim strWrite() As String
         Dim dlgResult As DialogResult
-        Dim ListView1 As ListViewItem
-        Dim ListView2 As ListViewItem
 
         ' Cleared before each check; subCheckTextBox sets it to 1 on the first failing box.
         Me.GroupBox2.Tag = 0 'チェックエラー
@@ -429,14 +427,12 @@ Public Class frmCareManager
             strWrite(4) = CType(cmbOfficeNum.SelectedValue, String)
 
             If btnSaveAs.Tag = intRecModeAddnew Then
-                ListView1 = New ListViewItem(strWrite)
-                Call lvSearchItem.Items.Add(ListView1)
+                Call lvSearchItem.Items.Add(New ListViewItem(strWrite))
             End If
 
             If btnSaveAs.Tag = intRecModeUpdate Then
-                ListView2 = New ListViewItem(strWrite)
                 ' Replaces the selected row in place, so its position and ID stay the same.
-                lvSearchItem.Items.Item(lvSearchItem.SelectedItems(0).Index) = ListView2
+                lvSearchItem.Items.Item(lvSearchItem.SelectedItems(0).Index) = New ListViewItem(strWrite)
             End If
 
             If btnSaveAs.Tag = intRecModeDelete Then
@@ -489,7 +485,6 @@ Public Class frmCareManager
             hReader.TrimWhiteSpace = True
 
             Dim arrData() As String
-            Dim ListView1 As ListViewItem
 
             Call lvSearchItem.Items.Clear()
 
@@ -518,9 +513,8 @@ Public Class frmCareManager
 
                 arrData = hReader.ReadFields()
 
-                ListView1 = New ListViewItem(arrData)
 
-                Call lvSearchItem.Items.Add(ListView1)
+                Call lvSearchItem.Items.Add(New ListViewItem(arrData))
 
             Loop
 

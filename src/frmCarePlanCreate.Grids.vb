@@ -12,12 +12,10 @@ Partial Public Class frmCarePlanCreate
 
     Private Sub Set_InitPlan3Spred()
 
-        Dim columnHeaderRenderer As New MyEnhancedColumnHeaderRenderer
-        Dim rowHeaderRenderer3 As New MyEnhancedRowHeaderRenderer
         spdPlan3.SuspendLayout()
 
-        spdPlan3.ActiveSheet.ColumnHeader.DefaultStyle.Renderer = columnHeaderRenderer
-        spdPlan3.ActiveSheet.RowHeader.DefaultStyle.Renderer = rowHeaderRenderer3
+        spdPlan3.ActiveSheet.ColumnHeader.DefaultStyle.Renderer = New MyEnhancedColumnHeaderRenderer()
+        spdPlan3.ActiveSheet.RowHeader.DefaultStyle.Renderer = New MyEnhancedRowHeaderRenderer()
 
 
 
@@ -116,14 +114,12 @@ Partial Public Class frmCarePlanCreate
         End With
 
         ' スプレッドのInputMap(キー定義)を取得しカスタマイズする
-        im1 = New InputMap()
         im1 = spdPlan3.GetInputMap(InputMapMode.WhenFocused)
 
         ' Ctrl+V pastes values only, so formatting from the source is not pasted into the grid.
         im1.Put(New Keystroke(Keys.V, Keys.Control), SpreadActions.ClipboardPasteValues)
         im1.Put(New Keystroke(Keys.Delete, Keys.None), SpreadActions.ClearCell)
 
-        im2 = New InputMap()
         im2 = spdPlan3.GetInputMap(InputMapMode.WhenAncestorOfFocused)
         ' F2 to F4 are mapped to no action while focus is in the grid's editor.
         im2.Put(New Keystroke(Keys.F2, Keys.None), SpreadActions.None)

@@ -6,10 +6,6 @@ Partial Public Class frmCarePlanCreate
     Inherits System.Windows.Forms.Form
 
 #Region "変数宣言"
-    '保険者マスタ
-
-    'ログインしている人の情報
-
     '利用者マスタ 変数
     Private bolModifyFlag As Boolean = False '変更ありフラグ
     Private strSelectedKey As String = String.Empty '変更処理対象(選択されたもの）のKey
@@ -150,7 +146,6 @@ Partial Public Class frmCarePlanCreate
 
         'スプレッド初期化
         txtRiyosyaName2.Clear()
-        ' Now includes the time of day, not only the date.
         dtpMakeDate2.Value = Now
         With spdPlan2_Sheet1
             For i = 0 To .RowCount - 1

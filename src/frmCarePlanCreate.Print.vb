@@ -9,16 +9,6 @@ Imports Hos.CnDraw.Constants
 Partial Public Class frmCarePlanCreate
     Inherits System.Windows.Forms.Form
 
-#Region "クラス内変数"
-
-    '' 変更フラグ
-
-    '' 選択中のケアプラン履歴キー
-
-    '' PDF出力先フォルダ
-
-#End Region
-
 #Region "コントロールイベント"
 
     '   Comment :   キー入力イベント_表(表3)
@@ -252,7 +242,7 @@ Partial Public Class frmCarePlanCreate
                 cnfrm = cndrw.OpenForm("CarePlan.rse")
 
                 ' PDFの出力
-                strFileName = CStr("Plan1_" + strSelectedKey + dtpMakeDate1.Value.ToString("_yyyyMMdd") + ".pdf")
+                strFileName = "Plan1_" + strSelectedKey + dtpMakeDate1.Value.ToString("_yyyyMMdd") + ".pdf"
                 cnJob = New CnFileOutJob(ConFileType.TYPE_PDFDOCUMENT, strFileName)
                 cnJob.Document.Compress = True
 
@@ -349,7 +339,6 @@ Partial Public Class frmCarePlanCreate
             Dim cnfrm As CnForm
             Dim bolJobStarted As Boolean
             Dim cnJob As CnFileOutJob
-            Dim pdf As CnPdfDocument
             Dim lst_need As CnListField
             Dim lst_long_memo As CnListField
             Dim lst_long_period As CnListField
@@ -389,10 +378,9 @@ Partial Public Class frmCarePlanCreate
                 cnfrm = cndrw.OpenForm(strFmtName)
 
                 ' PDFの出力
-                strFileName = CStr("Plan2_" + strSelectedKey + dtpMakeDate2.Value.ToString("_yyyyMMdd") + ".pdf")
+                strFileName = "Plan2_" + strSelectedKey + dtpMakeDate2.Value.ToString("_yyyyMMdd") + ".pdf"
                 cnJob = New CnFileOutJob(ConFileType.TYPE_PDFDOCUMENT, strFileName)
-                pdf = cnJob.Document
-                pdf.Compress = True
+                cnJob.Document.Compress = True
 
                 Try
                     ' 印刷のJobを開始
@@ -536,12 +524,10 @@ Partial Public Class frmCarePlanCreate
         Try
 
             ' 作成年月日
-            Dim datMakeDate As CnText = CType(cnForm.CnObjects.Items("datMakeDate"), CnText)
-            datMakeDate.Text = dtpMakeDate2.Text
+            CType(cnForm.CnObjects.Items("datMakeDate"), CnText).Text = dtpMakeDate2.Text
 
             ' 利用者名
-            Dim datRiyosyaName As CnText = CType(cnForm.CnObjects.Items("datRiyosyaName"), CnText)
-            datRiyosyaName.Text = txtRiyosyaName2.Text
+            CType(cnForm.CnObjects.Items("datRiyosyaName"), CnText).Text = txtRiyosyaName2.Text
 
             Return True
         Catch ex As Exception
@@ -564,7 +550,6 @@ Partial Public Class frmCarePlanCreate
             Dim cnfrm As CnForm
             Dim bolJobStarted As Boolean
             Dim cnJob As CnFileOutJob
-            Dim pdf As CnPdfDocument
 
             strPrtPath = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location)
             strFileName = String.Empty
@@ -588,10 +573,9 @@ Partial Public Class frmCarePlanCreate
                 cnfrm = cndrw.OpenForm(strFmtName)
 
                 ' PDFの出力
-                strFileName = CStr("Plan3_" + strSelectedKey + dtpMakeDate3.Value.ToString("_yyyyMMdd") + ".pdf")
+                strFileName = "Plan3_" + strSelectedKey + dtpMakeDate3.Value.ToString("_yyyyMMdd") + ".pdf"
                 cnJob = New CnFileOutJob(ConFileType.TYPE_PDFDOCUMENT, strFileName)
-                pdf = cnJob.Document
-                pdf.Compress = True
+                cnJob.Document.Compress = True
 
                 Try
                     ' 印刷のJobを開始
@@ -685,20 +669,16 @@ Partial Public Class frmCarePlanCreate
         Try
 
             ' 作成年月日
-            Dim datMakeDate As CnText = CType(cnForm.CnObjects.Items("datMakeDate"), CnText)
-            datMakeDate.Text = dtpMakeDate3.Text
+            CType(cnForm.CnObjects.Items("datMakeDate"), CnText).Text = dtpMakeDate3.Text
 
             ' 利用者名
-            Dim datRiyosyaName As CnText = CType(cnForm.CnObjects.Items("datRiyosyaName"), CnText)
-            datRiyosyaName.Text = txtRiyosyaName3.Text
+            CType(cnForm.CnObjects.Items("datRiyosyaName"), CnText).Text = txtRiyosyaName3.Text
 
             ' サービスメモ1
-            Dim datServiceMemo1 As CnText = CType(cnForm.CnObjects.Items("datServiceMemo1"), CnText)
-            datServiceMemo1.Text = txtServiceMemo1.Text
+            CType(cnForm.CnObjects.Items("datServiceMemo1"), CnText).Text = txtServiceMemo1.Text
 
             ' サービスメモ2
-            Dim datServiceMemo2 As CnText = CType(cnForm.CnObjects.Items("datServiceMemo2"), CnText)
-            datServiceMemo2.Text = txtServiceMemo2.Text
+            CType(cnForm.CnObjects.Items("datServiceMemo2"), CnText).Text = txtServiceMemo2.Text
 
             Return True
         Catch ex As Exception

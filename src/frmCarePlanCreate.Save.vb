@@ -5,7 +5,6 @@ Imports System.Text
 
 Partial Public Class frmCarePlanCreate
 	Inherits System.Windows.Forms.Form
-	#Region "変数、定数、列挙体宣言"
 
     Private Function GetControlModified() As Boolean
         Dim strDiffRiyosyaInfo As String = String.Empty
@@ -51,8 +50,6 @@ Partial Public Class frmCarePlanCreate
         strDiffRiyosyaInfo = strDiffRiyosyaInfo & chkDisease.Checked.ToString
         strDiffRiyosyaInfo = strDiffRiyosyaInfo & chkOther.Checked.ToString
         strDiffRiyosyaInfo = strDiffRiyosyaInfo & txtOther.Text
-
-        Exit Sub
 
     End Sub
 
@@ -199,12 +196,9 @@ Partial Public Class frmCarePlanCreate
 
                 ' A user with no existing row gets a new row appended at the end.
                 If intSaveRowIndx = -1 Then
-                    Dim itemFac As New System.Windows.Forms.ListViewItem(strArray)
-                    listHidden.Items.Add(itemFac)
+                    listHidden.Items.Add(New System.Windows.Forms.ListViewItem(strArray))
                 Else
-                    Dim itemFac As New System.Windows.Forms.ListViewItem(strArray)
-
-                    listHidden.Items.Item(intSaveRowIndx) = itemFac
+                    listHidden.Items.Item(intSaveRowIndx) = New System.Windows.Forms.ListViewItem(strArray)
                 End If
 
                 If subSaveListView(strFileName) = False Then
@@ -575,6 +569,5 @@ Partial Public Class frmCarePlanCreate
     Private Sub spdPlan3_EditModeOff(ByVal sender As Object, ByVal e As System.EventArgs) Handles spdPlan3.EditModeOff
         RemoveHandler spdPlan3.EditingControl.KeyDown, AddressOf spdPlan3_KeyDown
     End Sub
-    #End Region
 
 End Class

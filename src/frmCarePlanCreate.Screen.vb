@@ -1,8 +1,6 @@
 Partial Public Class frmCarePlanCreate
     Inherits System.Windows.Forms.Form
 
-    ''変数
-
     ''定数
     Private Const SPRED3_DEF_ROW_HEIGHT As Integer = 12        '共通項目部(Spread3)の規定行の高さ
 
@@ -351,7 +349,6 @@ Partial Public Class frmCarePlanCreate
         '========================================================================================================
 
         bldFont = New Font("ＭＳ ゴシック", 11)
-        objStyle = New FarPoint.Win.Spread.CellType.TextCellType
 
         With spdEmergency.ActiveSheet
             ' This sets two contact rows and four columns. The widths below add up to 180 + 180 +
@@ -412,7 +409,6 @@ Partial Public Class frmCarePlanCreate
 
         'SpreadキーによるCopy&Paste禁止処理
         'Deletキー(Clear)及びCopy&Paste禁止処理
-        objInputMap = New FarPoint.Win.Spread.InputMap
         objInputMap = spdEmergency.GetInputMap(FarPoint.Win.Spread.InputMapMode.WhenAncestorOfFocused)
         ' F2 to F4 are mapped to no action while focus is within the emergency grid, which adds to
         ' the read-only mode set above.
@@ -618,7 +614,6 @@ Partial Public Class frmCarePlanCreate
 
         '複写、ロック解除対策
         'Deletキー及びCopy&Paste禁止処理
-        objInputMap = New FarPoint.Win.Spread.InputMap
         ' While the grid has focus, Ctrl+V is bound to pasting values only and Delete clears the
         ' cell, so the cell types set above stay in place.
         objInputMap = spdPlan2.GetInputMap(FarPoint.Win.Spread.InputMapMode.WhenFocused)
@@ -626,7 +621,6 @@ Partial Public Class frmCarePlanCreate
         objInputMap.Put(New FarPoint.Win.Spread.Keystroke(Keys.Delete, Keys.None), FarPoint.Win.Spread.SpreadActions.ClearCell)
 
         'Deletキー(Clear)及びCopy&Paste禁止処理
-        objInputMap = New FarPoint.Win.Spread.InputMap
         ' F2 to F4 do nothing while focus is anywhere inside the grid.
         objInputMap = spdPlan2.GetInputMap(FarPoint.Win.Spread.InputMapMode.WhenAncestorOfFocused)
         objInputMap.Put(New FarPoint.Win.Spread.Keystroke(Keys.F2, Keys.None), FarPoint.Win.Spread.SpreadActions.None)
