@@ -380,14 +380,17 @@ Namespace FarPoint.Win.Spread
             End If
         End Sub
 
+        ''' <summary>Mono's EndEdit pushes the editor's value also when it is unchanged: only a
+        ''' changed value is an EditChange.</summary>
         Private Sub grid_CellValuePushed(ByVal sender As Object, ByVal e As DataGridViewCellValueEventArgs) Handles grid.CellValuePushed
             Dim cell As Cell = ActiveSheet.Cells(e.RowIndex, e.ColumnIndex)
+            Dim before As String = cell.Text
             If TypeOf cell.CellType Is CheckBoxCellType Then
                 cell.Value = CBool(e.Value)
             Else
                 cell.Text = Convert.ToString(e.Value)
             End If
-            RaiseEvent EditChange(Me, New EditorNotifyEventArgs(e.RowIndex, e.ColumnIndex))
+            If cell.Text <> before Then RaiseEvent EditChange(Me, New EditorNotifyEventArgs(e.RowIndex, e.ColumnIndex))
         End Sub
 
         Private Sub grid_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As EventArgs) Handles grid.CurrentCellDirtyStateChanged

@@ -47,6 +47,9 @@ Public Class CarePlanTable2Tests
                 Assert.Equal("11", sheet.Cells(0, 8).Value)
                 Assert.Equal("0002", sheet.Cells(0, 9).Value)
                 Assert.Equal("ひまわり訪問介護センター", sheet.Cells(0, 9).Text)
+                ' an edit that ends with the service unchanged keeps the provider
+                Answering(Function(f) DialogResult.Cancel, Sub() TypeInto(grid, 0, 8, "訪問介護"))
+                Assert.Equal("ひまわり訪問介護センター", sheet.Cells(0, 9).Text)
                 PickIn(grid, 1, 8, "家族の支援")
                 Assert.Equal(False, sheet.Cells(1, 7).Value)
                 Assert.Equal("90", sheet.Cells(1, 8).Value)
